@@ -216,7 +216,7 @@ Partial Public Class xiaoshoujilu
     End Sub
 
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim modification As New ziliao
+        Dim modification As New xiugai
         ' The edit form opens without blocking, and this grid is not reloaded after edits.
         modification.Show()
     End Sub
