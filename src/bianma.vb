@@ -54,7 +54,7 @@ Public Class bianma
         yumoney = dr(2)
         yucishu = dr(3)
         dr.Close()
-        Label2.Text = "剩余数量：" & yucishu & "；剩余金额：" & yumoney & "；剩余次数：" & yucishu
+        Label2.Text = "剩余数量：" & yushu & "；剩余金额：" & yumoney & "；剩余次数：" & yucishu
         ' TextBox2 keeps the remaining amount as text. Button8_Click divides it by the number of
         ' delivery days, so it must hold a whole number there.
         TextBox2.Text = yushu
@@ -81,9 +81,9 @@ Public Class bianma
             date5 = DateTimePicker1.Value
             Dim time2 As Date = date5.AddDays(1)
             Dim st As New zhucebiao
-            Dim date1 As Date = Now
-            ' DateDiff by day counts calendar-day boundaries and ignores the time of day. A pause
-            ' end before today gives a negative count, which moves jzrq earlier.
+            Dim date1 As Date = Today
+            ' Counted from the start of today, DateDiff by day gives the whole days to the pause end
+            ' whatever its time of day. A pause end before today moves jzrq earlier.
             Dim int As Integer = DateDiff(DateInterval.Day, date1, date5)
             Dim oledbcon As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             oledbcon.Open()
@@ -407,7 +407,7 @@ Public Class bianma
             date3 = DateTimePicker3.Value
             date5 = date3.AddDays(1)
             Dim st As New zhucebiao
-            Dim date1 As Date = Now
+            Dim date1 As Date = Today
             Dim int As Integer = DateDiff(DateInterval.Day, date1, date3)
             Dim oledbcon As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             oledbcon.Open()
