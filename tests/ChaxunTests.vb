@@ -29,7 +29,7 @@ Public Class ChaxunTests
     End Function
 
     Private Shared Function Liebiao(ByVal kuang As ComboBox) As String()
-        Return kuang.Items.Cast(Of Object).Select(Function(x) kuang.GetItemText(x)).ToArray()
+        Return Paixu(kuang.Items.Cast(Of Object).Select(Function(x) kuang.GetItemText(x)).ToArray())
     End Function
 
     <Fact>
@@ -44,7 +44,7 @@ Public Class ChaxunTests
     <Fact>
     Public Sub CustomersByAreaFromTheLoadedList()
         Dim f As xiaoshoujilu = Dakai(Of xiaoshoujilu)()
-        Assert.Equal(Paixu("东区", "西区"), Liebiao(f.ComboBox1).OrderBy(Function(z) z, StringComparer.Ordinal).ToArray())
+        Assert.Equal(Paixu("东区", "西区"), Liebiao(f.ComboBox1))
         f.ComboBox1.Text = "东区"
         f.Button2.PerformClick()
         Assert.Equal(Paixu("张三", "王二"), Lie(f.DataGrid1.DataSource, "姓名"))
@@ -81,9 +81,9 @@ Public Class ChaxunTests
     <Fact>
     Public Sub DeliveredAllByCourierCustomerAndProduct()
         Dim f As songnaichaxun = Songnai()
-        Assert.Equal(Paixu("刘七", "王五"), Liebiao(f.ComboBox1).OrderBy(Function(z) z, StringComparer.Ordinal).ToArray())
-        Assert.Equal(Paixu("张三", "李四"), Liebiao(f.ComboBox2).OrderBy(Function(z) z, StringComparer.Ordinal).ToArray())
-        Assert.Equal(Paixu("酸奶", "鲜奶"), Liebiao(f.ComboBox3).OrderBy(Function(z) z, StringComparer.Ordinal).ToArray())
+        Assert.Equal(Paixu("刘七", "王五"), Liebiao(f.ComboBox1))
+        Assert.Equal(Paixu("张三", "李四"), Liebiao(f.ComboBox2))
+        Assert.Equal(Paixu("酸奶", "鲜奶"), Liebiao(f.ComboBox3))
         f.Button1.PerformClick()
         Assert.Equal(Paixu("张三", "李四"), Lie(f.DataGridView1.DataSource, "姓名"))
         Assert.Equal("3", f.Label5.Text)
@@ -120,8 +120,8 @@ Public Class ChaxunTests
         Dim f As xianjinjizhangbiao = Dakai(Of xianjinjizhangbiao)()
         f.DateTimePicker1.Value = Jintian.AddDays(-1)
         f.DateTimePicker2.Value = Jintian
-        Assert.Equal(Paixu("塑料箱", "玻璃瓶"), Liebiao(f.ComboBox2).OrderBy(Function(z) z, StringComparer.Ordinal).ToArray())
-        Assert.Equal(Paixu("刘七", "王五"), Liebiao(f.ComboBox3).OrderBy(Function(z) z, StringComparer.Ordinal).ToArray())
+        Assert.Equal(Paixu("塑料箱", "玻璃瓶"), Liebiao(f.ComboBox2))
+        Assert.Equal(Paixu("刘七", "王五"), Liebiao(f.ComboBox3))
         f.Button1.PerformClick()
         Assert.Equal(Paixu("塑料箱", "玻璃瓶"), Lie(f.DataGrid1.DataSource, "型号名称"))
         f.ComboBox1.Text = "奶箱"

@@ -19,6 +19,8 @@ Public Class DingdanTests
         Next
     End Sub
 
+    Public Shared ReadOnly Pingmu As New TheoryData(Of String) From {"liudongjiayou", "xiugai", "genghuan"}
+
     Friend Shared Function Kai(ByVal ming As String) As Form
         Dim f As Form = CType(Activator.CreateInstance(GetType(zhucebiao).Assembly.GetType("至赢奶站配送管理系统." & ming)), Form)
         f.Show()
@@ -48,9 +50,7 @@ Public Class DingdanTests
     End Sub
 
     <Theory>
-    <InlineData("liudongjiayou")>
-    <InlineData("xiugai")>
-    <InlineData("genghuan")>
+    <MemberData(NameOf(Pingmu))>
     Public Sub LoadListsCouriersAndAreasOfSavedCustomers(ByVal ming As String)
         Dim f As Form = Kai(ming)
         Assert.Equal("王五", K(Of ComboBox)(f, "ComboBox3").GetItemText(K(Of ComboBox)(f, "ComboBox3").Items(0)))
@@ -58,9 +58,7 @@ Public Class DingdanTests
     End Sub
 
     <Theory>
-    <InlineData("liudongjiayou")>
-    <InlineData("xiugai")>
-    <InlineData("genghuan")>
+    <MemberData(NameOf(Pingmu))>
     Public Sub EnterOnNameLooksUpTheCustomer(ByVal ming As String)
         Dim f As Form = Kai(ming)
         K(Of TextBox)(f, "TextBox1").Text = "张三"
@@ -76,9 +74,7 @@ Public Class DingdanTests
     End Sub
 
     <Theory>
-    <InlineData("liudongjiayou")>
-    <InlineData("xiugai")>
-    <InlineData("genghuan")>
+    <MemberData(NameOf(Pingmu))>
     Public Sub EnterOnCountSetsAmountAndEnterOnAmountSetsPaid(ByVal ming As String)
         Dim f As Form = Kai(ming)
         K(Of TextBox)(f, "shuliang").Text = "2"
@@ -120,9 +116,7 @@ Public Class DingdanTests
     End Sub
 
     <Theory>
-    <InlineData("liudongjiayou")>
-    <InlineData("xiugai")>
-    <InlineData("genghuan")>
+    <MemberData(NameOf(Pingmu))>
     Public Sub SaveWithoutCycleOrOldProductShowsIncompleteAndWritesNothing(ByVal ming As String)
         Dim f As Form = Kai(ming)
         Tianxie(f, "", 4, "20")
@@ -137,9 +131,7 @@ Public Class DingdanTests
     End Sub
 
     <Theory>
-    <InlineData("liudongjiayou")>
-    <InlineData("xiugai")>
-    <InlineData("genghuan")>
+    <MemberData(NameOf(Pingmu))>
     Public Sub EachCycleSetsEndDateAndDeliveryDays(ByVal ming As String)
         Dim f As Form = Kai(ming)
         Dim zhouyisan As Func(Of Date, Boolean) = Function(d) d.DayOfWeek = DayOfWeek.Monday OrElse d.DayOfWeek = DayOfWeek.Wednesday
@@ -159,9 +151,7 @@ Public Class DingdanTests
     End Sub
 
     <Theory>
-    <InlineData("liudongjiayou")>
-    <InlineData("xiugai")>
-    <InlineData("genghuan")>
+    <MemberData(NameOf(Pingmu))>
     Public Sub PrintRendersTheReceiptOfTheLastSave(ByVal ming As String)
         Dim f As Form = Kai(ming)
         Dim dayin As PrintDocument = CType(f.GetType().GetProperty("PrintDocument2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), PrintDocument)
