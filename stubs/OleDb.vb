@@ -59,8 +59,7 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbParameter
-        Public Property ParameterName As String
-        Public Property OleDbType As OleDbType
+        Friend Leixing As OleDbType
         Public Property Value As Object
     End Class
 
@@ -68,13 +67,13 @@ Namespace Global.System.Data.OleDb
         Friend ReadOnly Liebiao As New List(Of OleDbParameter)
 
         Public Function Add(ByVal parameterName As String, ByVal oleDbType As OleDbType) As OleDbParameter
-            Dim canshu As New OleDbParameter With {.ParameterName = parameterName, .OleDbType = oleDbType}
+            Dim canshu As New OleDbParameter With {.Leixing = oleDbType}
             Liebiao.Add(canshu)
             Return canshu
         End Function
 
         Public Function AddWithValue(ByVal parameterName As String, ByVal value As Object) As OleDbParameter
-            Dim canshu As New OleDbParameter With {.ParameterName = parameterName, .Value = value}
+            Dim canshu As New OleDbParameter With {.Value = value}
             Liebiao.Add(canshu)
             Return canshu
         End Function
@@ -165,7 +164,7 @@ Namespace Global.System.Data.OleDb
             Dim riqi As Date
             If v Is Nothing OrElse v Is DBNull.Value Then Return DBNull.Value
             If TypeOf v Is Date Then Return Geshi(CDate(v))
-            If canshu.OleDbType = OleDbType.Date Then Return Geshi(Convert.ToDateTime(v))
+            If canshu.Leixing = OleDbType.Date Then Return Geshi(Convert.ToDateTime(v))
             If TypeOf v Is String AndAlso ShiRiqi(CStr(v), riqi) Then Return Geshi(riqi)
             Return v
         End Function
