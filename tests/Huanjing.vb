@@ -32,6 +32,7 @@ Public Module Huanjing
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
+        Dakuang()
         File.Delete(Shujuku)
         Dim jiaoben As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "milk.sql"))
         Sql(jiaoben)
@@ -73,26 +74,37 @@ Public Module Huanjing
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Does what a user does and answers each message box it shows; returns their texts.</summary>
+    ''' <summary>Does what a user does; each message box it shows gets the answer; returns their texts.</summary>
     Public Function Dianji(ByVal dongzuo As Action, Optional ByVal daan As DialogResult = DialogResult.OK) As List(Of String)
         Dim wenzi As New List(Of String)
-        Dim jishi As New Timer With {.Interval = 50}
-        AddHandler jishi.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.DialogResult = DialogResult.None Then
-                                           wenzi.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                                           f.DialogResult = daan
-                                       End If
-                                   Next
-                               End Sub
-        jishi.Start()
+        Kuangwen = wenzi
+        Huida = daan
         Try
             dongzuo()
             Application.DoEvents()
         Finally
-            jishi.Stop()
-            jishi.Dispose()
+            Kuangwen = New List(Of String)
+            Huida = DialogResult.OK
         End Try
         Return wenzi
     End Function
+
+    Private Jishi As Timer
+    Private Huida As DialogResult = DialogResult.OK
+    Private Kuangwen As New List(Of String)
+
+    ''' <summary>Answers every message box on the test's thread, so no test waits on one.</summary>
+    Private Sub Dakuang()
+        If Jishi IsNot Nothing Then Jishi.Dispose()
+        Jishi = New Timer With {.Interval = 50}
+        AddHandler Jishi.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.DialogResult = DialogResult.None Then
+                                           Kuangwen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                           f.DialogResult = Huida
+                                       End If
+                                   Next
+                               End Sub
+        Jishi.Start()
+    End Sub
 End Module
