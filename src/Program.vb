@@ -40,12 +40,11 @@ Public Class zhuchuangkou
             Function() New shoukuanchaxun, Function() New leibieshezhi, Function() New yingshoukuan,
             Function() New xianjinjizhangbiao, Function() New shanchu, Function() New shangpin}
         For Each xin As Func(Of Form) In chuangkou
-            Dim kaiqi As Func(Of Form) = xin
             Dim anniu As New Button With {.AutoSize = True}
             Using yangben As Form = xin()
                 anniu.Text = yangben.Text
             End Using
-            AddHandler anniu.Click, Sub() kaiqi().Show()
+            AddHandler anniu.Click, Sub() xin().Show()
             buju.Controls.Add(anniu)
         Next
         ClientSize = New Size(640, 200)

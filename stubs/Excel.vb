@@ -32,6 +32,16 @@ Namespace Global.Excel
             End Set
         End Property
 
+        ''' <summary>Writes a 2-D array from the given cell on and saves the sheet once.</summary>
+        Friend Sub Xie(ByVal hang As Integer, ByVal lie As Integer, ByVal shuzu As Array)
+            For i As Integer = 0 To shuzu.GetLength(0) - 1
+                For j As Integer = 0 To shuzu.GetLength(1) - 1
+                    Danyuange(New Point(lie + j, hang + i)) = shuzu.GetValue(i, j)
+                Next
+            Next
+            Baocun()
+        End Sub
+
         ''' <summary>A cell given as A1-style address, such as A2.</summary>
         Public Function Range(ByVal address As String) As Range
             Dim lie As Integer = 0
@@ -40,7 +50,7 @@ Namespace Global.Excel
                 lie = lie * 26 + (AscW(Char.ToUpperInvariant(address(i))) - AscW("A"c) + 1)
                 i += 1
             Loop
-            Return New Range(Me, CInt(address.Substring(i)), lie, 1, 1)
+            Return New Range(Me, CInt(address.Substring(i)), lie)
         End Function
 
         Private Sub Baocun()
@@ -73,30 +83,23 @@ Namespace Global.Excel
 
     Public Class Range
         Private ReadOnly Biao As Application
-        Private ReadOnly Hang, Lie, Hangshu, Lieshu As Integer
+        Private ReadOnly Hang, Lie As Integer
 
-        Friend Sub New(ByVal biao As Application, ByVal hang As Integer, ByVal lie As Integer, ByVal hangshu As Integer, ByVal lieshu As Integer)
+        Friend Sub New(ByVal biao As Application, ByVal hang As Integer, ByVal lie As Integer)
             Me.Biao = biao
             Me.Hang = hang
             Me.Lie = lie
-            Me.Hangshu = hangshu
-            Me.Lieshu = lieshu
         End Sub
 
         Public Function Resize(ByVal rowSize As Integer, ByVal columnSize As Integer) As Range
             If rowSize < 1 OrElse columnSize < 1 Then Throw New ArgumentException("Resize needs at least one row and one column.")
-            Return New Range(Biao, Hang, Lie, rowSize, columnSize)
+            Return New Range(Biao, Hang, Lie)
         End Function
 
-        ''' <summary>Takes a 2-D array the size of the range and writes it cell by cell.</summary>
+        ''' <summary>Takes a 2-D array the size of the range.</summary>
         Public WriteOnly Property Value As Object
             Set(ByVal zhi As Object)
-                Dim shuzu As Array = CType(zhi, Array)
-                For i As Integer = 0 To Hangshu - 1
-                    For j As Integer = 0 To Lieshu - 1
-                        Biao.Cells(Hang + i, Lie + j) = shuzu.GetValue(i, j)
-                    Next
-                Next
+                Biao.Xie(Hang, Lie, CType(zhi, Array))
             End Set
         End Property
     End Class
