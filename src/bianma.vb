@@ -23,8 +23,8 @@ Public Class bianma
     End Sub
 
     ''' <summary>
-    ''' Looks up the customer's remaining figures. It has no Try block, so a failed read or a type
-    ''' conversion error surfaces as an unhandled exception.
+    ''' Looks up the customer's remaining figures. It has no Try block, so a type conversion error
+    ''' surfaces as an unhandled exception.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If TextBox1.Text = "" Then
@@ -44,9 +44,13 @@ Public Class bianma
         cmd.CommandText = "select jzrq,yushu,yumoney,yucishu from dingnaikehu where xingming=?"
         cmd.Parameters.AddWithValue("?", TextBox1.Text)
         Dim dr As OleDbDataReader = cmd.ExecuteReader()
-        ' Only the first matching row is read. If no customer has this name, dr(0) throws because
-        ' the reader has no current row.
-        dr.Read()
+        ' Only the first matching row is read. An unknown name is reported and nothing is shown.
+        If Not dr.Read() Then
+            dr.Close()
+            oledbcon.Close()
+            MessageBox.Show("请输入正确的客户姓名")
+            Exit Sub
+        End If
         Dim jzrq As Date
         Dim yushu, yumoney, yucishu As String
         jzrq = dr(0)
@@ -81,24 +85,25 @@ Public Class bianma
             date5 = DateTimePicker1.Value
             Dim time2 As Date = date5.AddDays(1)
             Dim st As New zhucebiao
-            Dim date1 As Date = Today
-            ' Counted from the start of today, DateDiff by day gives the whole days to the pause end
-            ' whatever its time of day. A pause end before today moves jzrq earlier.
+            Dim date1 As Date = date3.Date
+            ' Counted from the start of the pause's first day, DateDiff by day gives the whole days
+            ' to the pause end whatever its time of day. A pause end before that moves jzrq earlier.
             Dim int As Integer = DateDiff(DateInterval.Day, date1, date5)
             Dim oledbcon As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             oledbcon.Open()
             Dim cmd As OleDbCommand = New OleDbCommand()
             cmd.Connection = oledbcon
-            cmd.CommandText = "select jzrq from dingnaikehu where xingming=?"
+            cmd.CommandText = "select jzrq from dingnaikehu where xingming=? and xiangmu=?"
             cmd.Parameters.AddWithValue("?", TextBox1.Text)
+            cmd.Parameters.AddWithValue("?", TextBox4.Text)
             Dim dr As OleDbDataReader = cmd.ExecuteReader()
             dr.Read()
             Dim jzrq As Date
             jzrq = dr(0)
             dr.Close()
             ' jzrq is read before any update so the shift starts from the stored end date. If
-            ' today is the 3rd and the pause ends on the 10th, int is 7, and a jzrq on the 20th
-            ' becomes the 27th.
+            ' the pause runs from the 3rd to the 10th, int is 7, and a jzrq on the 20th becomes
+            ' the 27th.
             lastdate = jzrq.AddDays(int)
 
             Dim kehu As String
@@ -203,6 +208,7 @@ Public Class bianma
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("?", CStr(qie))
             cmd.Parameters.AddWithValue("?", kehu)
+            cmd.ExecuteNonQuery()
             tx = ""
             str = "订奶"
             temp = "0"
@@ -220,7 +226,6 @@ Public Class bianma
             oledbcon.Close()
             oledbcon.Dispose()
 
-            cmd.ExecuteNonQuery()
             Dim tai As String
             tai = st.tai
             TextBox1.Text = ""
@@ -445,25 +450,29 @@ Public Class bianma
                 ' int is fixed before the loop, so every customer moves by the same count,
                 ' measured from their own stored jzrq.
                 lastdate = jzrq.AddDays(int)
-                cmd.CommandText = "update dingnaikehu set zhuangtai=? where xingming=?"
+                cmd.CommandText = "update dingnaikehu set zhuangtai=? where xingming=? and xiangmu=?"
                 cmd.Parameters.Clear()
                 cmd.Parameters.AddWithValue("?", str4)
                 cmd.Parameters.AddWithValue("?", kehu)
+                cmd.Parameters.AddWithValue("?", TextBox3.Text)
                 cmd.ExecuteNonQuery()
-                cmd.CommandText = "update dingnaikehu set tixing=? where xingming=?"
+                cmd.CommandText = "update dingnaikehu set tixing=? where xingming=? and xiangmu=?"
                 cmd.Parameters.Clear()
                 cmd.Parameters.AddWithValue("?", CStr(date3))
                 cmd.Parameters.AddWithValue("?", kehu)
+                cmd.Parameters.AddWithValue("?", TextBox3.Text)
                 cmd.ExecuteNonQuery()
-                cmd.CommandText = "update dingnaikehu set qisong=? where xingming=?"
+                cmd.CommandText = "update dingnaikehu set qisong=? where xingming=? and xiangmu=?"
                 cmd.Parameters.Clear()
                 cmd.Parameters.AddWithValue("?", CStr(date5))
                 cmd.Parameters.AddWithValue("?", kehu)
+                cmd.Parameters.AddWithValue("?", TextBox3.Text)
                 cmd.ExecuteNonQuery()
-                cmd.CommandText = "update dingnaikehu set jzrq=? where xingming=?"
+                cmd.CommandText = "update dingnaikehu set jzrq=? where xingming=? and xiangmu=?"
                 cmd.Parameters.Clear()
                 cmd.Parameters.AddWithValue("?", CStr(lastdate))
                 cmd.Parameters.AddWithValue("?", kehu)
+                cmd.Parameters.AddWithValue("?", TextBox3.Text)
                 cmd.ExecuteNonQuery()
             Next
             Dim yy As String = DateTimePicker3.Value.Year.ToString

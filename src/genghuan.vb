@@ -164,9 +164,9 @@ Public Class genghuan
                     Dim mydr As OleDbDataReader
                     mydr = mycomm.ExecuteReader
                     Do While mydr.Read()
-                        ComboBox1.Text = (mydr.Item(0))
-                        TextBox3.Text = (mydr.Item(1))
-                        TextBox4.Text = (mydr.Item(2))
+                        ComboBox1.Text = mydr.Item(0).ToString
+                        TextBox3.Text = mydr.Item(1).ToString
+                        TextBox4.Text = mydr.Item(2).ToString
 
                     Loop
                     mydr.Close()
@@ -255,14 +255,16 @@ Public Class genghuan
         Dim danhao1 As String
         Dim shouhuoren As String = Trim(ComboBox3.Text)
 
-        mycomm.CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,money,zhuangtai,huohao,yingyeyuan,kehu,diqu)values((?,?,?,?,?,?,?,?,?)"
+        mycomm.CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,[money],zhuangtai,huohao,yingyeyuan,kehu,diqu)values(?,?,?,?,?,?,?,?,?,?,?)"
         mycomm.Parameters.Add("@shijian", OleDbType.Date).Value = Convert.ToDateTime(DateTimePicker1.Value.ToString)
         mycomm.Parameters.AddWithValue("@file", file)
         mycomm.Parameters.AddWithValue("@bianhao", bianhao.Text)
         mycomm.Parameters.AddWithValue("@shuliang", shuliang.Text)
         mycomm.Parameters.AddWithValue("@yifu", TextBox9.Text)
         mycomm.Parameters.AddWithValue("@money", TextBox10.Text)
+        mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
         mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
+        mycomm.Parameters.AddWithValue("@yingyeyuan", yonghuming)
         mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
         mycomm.Parameters.AddWithValue("@shouhuoren", shouhuoren)
         mycomm.ExecuteNonQuery()
@@ -281,15 +283,13 @@ Public Class genghuan
         x = hao + 1
         danhao = CType(x, String)
         Label19.Text = danjuhao
-        mycomm.CommandText = "update danju set hao='" & danjuhao & "'"
+        mycomm.CommandText = "update danju set hao=?"
         mycomm.ExecuteNonQuery()
         mycomm.Parameters.Clear()
         mycomm.CommandText = "update xiaoshou set danhao='" & danjuhao & "' where kehu=? and zhuangtai='" & zhuangtai3 & "'"
         mycomm.Parameters.AddWithValue("@kehu", xiaoqu)
         mycomm.ExecuteNonQuery()
         Dim zhuangtaixiugai As String = "未打印"
-        myconn.Close()
-        myconn.Dispose()
         PrintDocument2.Print()
         Dim mm As Integer = 0
         Do
@@ -299,8 +299,10 @@ Public Class genghuan
         Dim zhuangtai2 As String = "已打印"
         mycomm.CommandText = "update xiaoshou set zhuangtai='" & zhuangtai2 & "' where zhuangtai='" & zhuangtaixiugai & "'"
         mycomm.ExecuteNonQuery()
-        mycomm.CommandText = "delete xiaoshou where zhuangtai='" & zhuangtaixiugai & "'"
+        mycomm.CommandText = "delete from xiaoshou where zhuangtai='" & zhuangtaixiugai & "'"
         mycomm.ExecuteNonQuery()
+        myconn.Close()
+        myconn.Dispose()
 
         bianhao.Text = ""
         shuliang.Text = "0"
@@ -342,7 +344,7 @@ Public Class genghuan
         Dim mydr2 As OleDbDataReader
         mydr2 = mycomm.ExecuteReader
         mydr2.Read()
-        pzongheji = (mydr2.Item(0))
+        pzongheji = If(IsDBNull(mydr2.Item(0)), 0D, CDec(mydr2.Item(0)))
         mydr2.Close()
         mycomm.Parameters.Clear()
         danjia = zhuce.danjia
@@ -459,6 +461,11 @@ Public Class genghuan
         Else
             qi = "不送"
         End If
+        ' Nothing is deleted until the numbers parse and the weekday cycle has a checked day.
+        If (Trim(ComboBox4.Text) = "每周七天中选择" And count = 0) Or Not IsNumeric(shuliang.Text) Or Not IsNumeric(TextBox2.Text) Or Not IsNumeric(TextBox10.Text) Or Not IsNumeric(TextBox9.Text) Then
+            MessageBox.Show("信息不完整")
+            Exit Sub
+        End If
 
         Dim myconn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
         myconn.Open()
@@ -511,9 +518,8 @@ Public Class genghuan
         Dim songnai As String = "未送"
         Dim zhouqi As String = Trim(ComboBox4.Text)
         Dim zhekou As String
-        ' The unpaid part is computed in whole numbers, and CInt rounds halves to even. For
-        ' example, amount 210 and paid 200 store 10. Non-numeric text in either box throws here.
-        zhekou = CInt(TextBox10.Text) - CInt(TextBox9.Text)
+        ' The unpaid part keeps the cents. For example, amount 210.5 and paid 200 store 10.5.
+        zhekou = CDec(TextBox10.Text) - CDec(TextBox9.Text)
         Dim snaipin As Date = DateTimePicker1.Value
         Dim jiezhi As Date
         Dim aa As Integer
@@ -592,9 +598,9 @@ Public Class genghuan
         Dim total As String
         total = shuliang.Text
         If Trim(ComboBox4.Text) = "每周七天中选择" Then
-            ' Walks TextBox2 consecutive calendar days from the start date and inserts a row only
-            ' on checked weekdays. For example, 7 days from a Monday with Monday, Wednesday and
-            ' Friday checked gives 3 rows.
+            ' Walks calendar days from the start date and inserts a row only on checked weekdays,
+            ' until TextBox2 rows are written. For example, 7 deliveries from a Monday with Monday,
+            ' Wednesday and Friday checked end on the Monday two weeks later.
             For i = 0 To CInt(TextBox2.Text) - 1
 
                 Dim d = DateAdd(DateInterval.Day, positive, daoqijiao)
@@ -707,16 +713,17 @@ Public Class genghuan
                     mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                     mycomm.ExecuteNonQuery()
                 End If
-                ' Advances one calendar day per pass, whether or not a row was inserted.
+                ' Advances one calendar day per pass; a day without delivery does not count.
+                If Choose(d.DayOfWeek + 1, qi, yi, er, san, si, wu, liu) <> "送" Then i = i - 1
                 positive = positive + 1
             Next
         ElseIf Trim(ComboBox4.Text) = "每天一次" Then
-            ' The first row is stamped with the current time. The loop then adds TextBox2 minus
-            ' one rows at 1, 2, ... days after the start date. With a count of 1 or less, only
-            ' this first row is written.
+            ' The first row is on the start date. The loop then adds TextBox2 minus one rows at
+            ' 1, 2, ... days after the start date. With a count of 1 or less, only this first
+            ' row is written.
             mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
             mycomm.Parameters.Clear()
-            mycomm.Parameters.AddWithValue("@shijian", CStr(Now))
+            mycomm.Parameters.AddWithValue("@shijian", CStr(daoqijiao))
             mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
             mycomm.Parameters.AddWithValue("@shuliang", total)
             mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
@@ -751,7 +758,7 @@ Public Class genghuan
         ElseIf Trim(ComboBox4.Text) = "两天一次" Then
             mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
             mycomm.Parameters.Clear()
-            mycomm.Parameters.AddWithValue("@shijian", CStr(Now))
+            mycomm.Parameters.AddWithValue("@shijian", CStr(daoqijiao))
             mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
             mycomm.Parameters.AddWithValue("@shuliang", total)
             mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
@@ -766,7 +773,7 @@ Public Class genghuan
 
             For i = 0 To CInt(TextBox2.Text) - 2
 
-                ' Offsets grow by two. For example, 4 deliveries give the current-time row plus
+                ' Offsets grow by two. For example, 4 deliveries give the start-date row plus
                 ' rows 2, 4 and 6 days after the start.
                 positive = positive + 2
                 Dim d = DateAdd(DateInterval.Day, positive, daoqijiao)
@@ -791,7 +798,7 @@ Public Class genghuan
         ElseIf Trim(ComboBox4.Text) = "三天一次" Then
             mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
             mycomm.Parameters.Clear()
-            mycomm.Parameters.AddWithValue("@shijian", CStr(Now))
+            mycomm.Parameters.AddWithValue("@shijian", CStr(daoqijiao))
             mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
             mycomm.Parameters.AddWithValue("@shuliang", total)
             mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
@@ -831,8 +838,8 @@ Public Class genghuan
         Dim shouhuor As String
         ' Only an underpayment is recorded; paying the full amount or more adds no row. For
         ' example, amount 210 and paid 150 record 60.
-        If CInt(TextBox9.Text) < CInt(TextBox10.Text) Then
-            shouhuor = CInt(TextBox10.Text) - CInt(TextBox9.Text)
+        If CDec(TextBox9.Text) < CDec(TextBox10.Text) Then
+            shouhuor = CDec(TextBox10.Text) - CDec(TextBox9.Text)
             mycomm.CommandText = "insert into yingshou(shijian,xiangmu,[money],kehu)values(?,?,?,?)"
             mycomm.Parameters.Clear()
             mycomm.Parameters.AddWithValue("@shijian", " " & Now & " ")

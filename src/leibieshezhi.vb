@@ -28,9 +28,9 @@ Public Class leibieshezhi
         names = zhuce.name()
         Dim z As Decimal
         Dim ex As Exception
-        ' The range covers whole days: it starts one second after midnight of the first picked
-        ' date and ends at 23:59:59 of the last.
-        sj1 = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        ' The range covers whole days: it starts at midnight of the first picked date and ends
+        ' at 23:59:59 of the last.
+        sj1 = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         sj2 = New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
         connstr = sj1.ToString
         s2 = sj2.ToString

@@ -171,9 +171,9 @@ Public Class liudongjiayou
                     oscar = myCommand.ExecuteReader()
                     ' When several rows share the name, the last row read wins.
                     While oscar.Read()
-                        ComboBox1.Text = oscar(0)
-                        TextBox3.Text = oscar(1)
-                        TextBox4.Text = oscar(2)
+                        ComboBox1.Text = oscar(0).ToString
+                        TextBox3.Text = oscar(1).ToString
+                        TextBox4.Text = oscar(2).ToString
                     End While
                     oscar.Close()
                     shuliang.Text = ""
@@ -256,10 +256,12 @@ Public Class liudongjiayou
             .Parameters.AddWithValue("@p2", shuliang.Text)
             .Parameters.AddWithValue("@p3", TextBox9.Text)
             .Parameters.AddWithValue("@p4", TextBox10.Text)
+            .Parameters.AddWithValue("@zhuangtai", zhuangtait1)
             .Parameters.AddWithValue("@p5", TextBox4.Text)
+            .Parameters.AddWithValue("@yingyeyuan", diming)
             .Parameters.AddWithValue("@p6", myshangdian)
             .Parameters.AddWithValue("@p7", myleibie)
-            .CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,money,zhuangtai,huohao,yingyeyuan,kehu,diqu)values((#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,'" & changzhu & "',?,?,?,?,?,?,?)"
+            .CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,[money],zhuangtai,huohao,yingyeyuan,kehu,diqu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,'" & changzhu & "',?,?,?,?,?,?,?,?,?)"
             .ExecuteNonQuery()
             .CommandText = "select hao from danju"
             Dim gongxie As System.Data.OleDb.OleDbDataReader = .ExecuteReader()
@@ -269,11 +271,12 @@ Public Class liudongjiayou
             ' + binds tighter than &, so newd + 1 is added before joining; with newd 41 the number
             ' ends in "042". Month and day are not padded, so each takes one or two digits.
             danjuhao = Now.Year.ToString & Now.Month.ToString & Now.Day.ToString & "0" & newd + 1
+            .Parameters.Clear()
             .Parameters.Add("@newd", SqlDbType.BigInt).Value = newd + 1
             kuncunt = newd + 1
             kuncun = kuncunt
             Label19.Text = danjuhao
-            .CommandText = "update danju set hao='" & danjuhao & "'"
+            .CommandText = "update danju set hao=?"
             .ExecuteNonQuery()
             .Parameters.Clear()
             .Parameters.AddWithValue("@kehu", kehu)
@@ -282,8 +285,6 @@ Public Class liudongjiayou
             .CommandText = "update xiaoshou set danhao='" & danjuhao & "' where kehu=? and zhuangtai='" & zhuangtait1 & "'"
             .ExecuteNonQuery()
             vpizhun = "未打印"
-            conOleDb.Close()
-            conOleDb.Dispose()
             PrintDocument2.Print()
             Dim deng As Integer = 0
             Do Until deng > 1000
@@ -293,8 +294,10 @@ Public Class liudongjiayou
             zhuangtait = "已打印"
             .CommandText = "update xiaoshou set zhuangtai='" & zhuangtait & "' where zhuangtai='" & vpizhun & "'"
             .ExecuteNonQuery()
-            .CommandText = "delete xiaoshou where zhuangtai='" & vpizhun & "'"
+            .CommandText = "delete from xiaoshou where zhuangtai='" & vpizhun & "'"
             .ExecuteNonQuery()
+            conOleDb.Close()
+            conOleDb.Dispose()
 
             bianhao.Text = ""
             shuliang.Text = "0"
@@ -336,7 +339,7 @@ Public Class liudongjiayou
             .CommandText = "select sum([money]) from xiaoshou where kehu=? and zhuangtai='" & mcxgz & "'"
             Dim sumd As System.Data.OleDb.OleDbDataReader = .ExecuteReader()
             sumd.Read()
-            pzongheji = sumd(0)
+            pzongheji = If(IsDBNull(sumd(0)), 0D, CDec(sumd(0)))
             sumd.Close()
             .Parameters.Clear()
         End With
@@ -385,8 +388,7 @@ Public Class liudongjiayou
         Dim shuju0 As String
         Dim hao As Integer
 
-        ' Only the three combo boxes are checked here. Empty or non-numeric text in shuliang,
-        ' TextBox2, TextBox9 or TextBox10 makes the CInt conversions below throw.
+        ' The three combo boxes are checked here; the numbers are checked before the first write.
         If ComboBox2.Text = "" Or ComboBox3.Text = "" Or ComboBox4.Text = "" Then
             MessageBox.Show("信息不完整")
             Return
@@ -448,6 +450,10 @@ Public Class liudongjiayou
         Else
             shuju7 = "不送"
         End If
+        If (Trim(ComboBox4.Text) = "每周七天中选择" And cinban = 0) Or Not IsNumeric(shuliang.Text) Or Not IsNumeric(TextBox2.Text) Or Not IsNumeric(TextBox10.Text) Or Not IsNumeric(TextBox9.Text) Then
+            MessageBox.Show("信息不完整")
+            Return
+        End If
 
         Dim conOleDb As System.Data.OleDb.OleDbConnection, myCommand As OleDb.OleDbCommand, oda As New System.Data.OleDb.OleDbDataAdapter
         conOleDb = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
@@ -480,9 +486,8 @@ Public Class liudongjiayou
         Dim zaowan As String = Trim(ComboBox2.Text)
         Dim beizhu As String = "未送"
         Dim zhouqi As String = Trim(ComboBox4.Text)
-        ' Both amounts are rounded to whole numbers by CInt before subtracting, using banker's
-        ' rounding. A total of 150 with 100.5 paid gives 150 - 100 = 50.
-        Dim weifu As String = CInt(TextBox10.Text) - CInt(TextBox9.Text)
+        ' The unpaid part keeps the cents. A total of 150 with 100.5 paid gives 49.5.
+        Dim weifu As String = CDec(TextBox10.Text) - CDec(TextBox9.Text)
         Dim mydnsj As Date = DateTimePicker1.Value
         Dim yingci As Integer
         Dim timet As Date
@@ -491,8 +496,7 @@ Public Class liudongjiayou
         If Trim(ComboBox4.Text) = "每周七天中选择" Then
             ' With weekday selection the end date spreads the total deliveries over whole weeks.
             ' For example, 10 deliveries on 5 checked days gives 10 / 5 * 7 = 14 days, and 10 on 3
-            ' days gives 23.33, stored as 23. With no weekday checked, cinban is 0, the division
-            ' yields infinity and the conversion to Integer throws.
+            ' days gives 23.33, stored as 23. The check above keeps cinban above 0 here.
             yingci = CInt(TextBox2.Text) / cinban * 7
             timet = mydnsj.AddDays(yingci)
         ElseIf Trim(ComboBox4.Text) = "每天一次" Then
@@ -556,10 +560,8 @@ Public Class liudongjiayou
             .Parameters.AddWithValue("@zaowan", zaowan)
             If Trim(ComboBox4.Text) = "每周七天中选择" Then
                 Dim percent As Integer
-                ' This loop walks TextBox2 calendar days from dnsj, not TextBox2 deliveries, and
-                ' writes a row only on checked weekdays. With 10 and all seven days checked it
-                ' writes 10 rows; with five days checked it writes only the checked days among
-                ' those 10.
+                ' This loop walks calendar days from dnsj and writes a row only on checked
+                ' weekdays, until TextBox2 rows are written.
                 For percent = 0 To CInt(TextBox2.Text) - 1
 
                     Dim iob As Date = DateAdd(DateInterval.Day, inban, dnsj)
@@ -601,14 +603,16 @@ Public Class liudongjiayou
                         .ExecuteNonQuery()
 
                     End If
+                    ' A day without delivery does not count toward the TextBox2 deliveries.
+                    If Choose(iob.DayOfWeek + 1, shuju7, shuju1, shuju2, shuju3, shuju4, shuju5, shuju6) <> "送" Then percent = percent - 1
                     inban = inban + 1
                 Next
             ElseIf Trim(ComboBox4.Text) = "每天一次" Then
 
-                ' The first delivery row is stamped with Now, not the chosen start date. The loop
+                ' The first delivery row is stamped with the chosen start date dnsj. The loop
                 ' below adds TextBox2 - 1 more rows counted from dnsj, so TextBox2 rows are
                 ' written in all. A total of 1 or 0 writes only this row.
-                .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & Now() & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & dnsj & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                 .ExecuteNonQuery()
                 Dim percent As Integer = 0
                 For percent = 0 To CInt(TextBox2.Text) - 2
@@ -619,12 +623,12 @@ Public Class liudongjiayou
                 Next
             ElseIf Trim(ComboBox4.Text) = "两天一次" Then
 
-                .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & Now() & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & dnsj & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                 .ExecuteNonQuery()
                 Dim percent As Integer = 0
                 For percent = 0 To CInt(TextBox2.Text) - 2
                     ' Each pass moves two more days from dnsj. For 4 deliveries the rows fall on
-                    ' Now, dnsj + 2, dnsj + 4 and dnsj + 6.
+                    ' dnsj, dnsj + 2, dnsj + 4 and dnsj + 6.
                     inban = inban + 2
                     Dim iob As Date = DateAdd(DateInterval.Day, inban, dnsj)
 
@@ -633,7 +637,7 @@ Public Class liudongjiayou
                 Next
             ElseIf Trim(ComboBox4.Text) = "三天一次" Then
 
-                .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & Now() & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & dnsj & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                 .ExecuteNonQuery()
                 Dim percent As Integer = 0
                 For percent = 0 To CInt(TextBox2.Text) - 2
@@ -646,8 +650,8 @@ Public Class liudongjiayou
 
             ' A receivable row is written only for underpayment; paying in full or more writes
             ' nothing to yingshou.
-            If CInt(TextBox9.Text) < CInt(TextBox10.Text) Then
-                shuju0 = CInt(TextBox10.Text) - CInt(TextBox9.Text)
+            If CDec(TextBox9.Text) < CDec(TextBox10.Text) Then
+                shuju0 = CDec(TextBox10.Text) - CDec(TextBox9.Text)
                 .Parameters.Clear()
                 .Parameters.AddWithValue("@xiangmu", bianhao.Text & " ")
                 .Parameters.AddWithValue("@kehu", TextBox1.Text)

@@ -19,6 +19,7 @@ Public Class shanchu
             Dim com1 As New OleDbCommand
             com1.Connection = con1
             If MessageBox.Show("删除后数据不能恢复，是否确认删除?", "提示信息", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then
+                con1.Close()
                 Exit Sub
             End If
 
@@ -63,6 +64,7 @@ Public Class shanchu
             Dim com1 As New OleDbCommand
             com1.Connection = con1
             If MessageBox.Show("数据删除后有可能会无法恢复，是否确认删除？", "", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then
+                con1.Close()
                 Exit Sub
             End If
             com1.CommandText = "delete from huiyuanka"
@@ -102,6 +104,7 @@ Public Class shanchu
         zxrdr.Close()
         If zcquanxian = 0 Then
             MessageBox.Show("没有权限")
+            conepr.Close()
             Exit Sub
         End If
         comm1.Parameters.Clear()

@@ -22,10 +22,10 @@ Public Class shoukuanchaxun
         Dim ShowDataSet = New DataSet()
         Dim zhucecarp2 As New zhucebiao()
         Dim username As String = zhucecarp2.name
-        ' The range runs from 00:00:01 on the start day to 23:59:59 on the end day, so a payment
-        ' stamped exactly at midnight on the start day is not counted. A start date later than the
+        ' The range runs from 00:00:00 on the start day to 23:59:59 on the end day, so a payment
+        ' stamped exactly at midnight on the start day is counted. A start date later than the
         ' end date gives no rows and a total of 0.
-        Dim time1 As New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim time1 As New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim time2 As New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
         Dim strtime1 As String = time1.ToString
         Dim strtime2 As String = time2.ToString
@@ -72,7 +72,7 @@ Public Class shoukuanchaxun
         Dim ShowDataSet = New DataSet()
         Dim zhucecarp2 As New zhucebiao()
         Dim username As String = zhucecarp2.name
-        Dim time1 As New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim time1 As New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim time2 As New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
         Dim strtime1 As String = time1.ToString
         Dim strtime2 As String = time2.ToString
@@ -117,7 +117,7 @@ Public Class shoukuanchaxun
         Dim ShowDataSet = New DataSet()
         Dim zhucecarp2 As New zhucebiao()
         Dim username As String = zhucecarp2.name
-        Dim time3 As New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim time3 As New DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim time4 As New DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
         Dim strtime3 As String = time3.ToString
         Dim strtime4 As String = time4.ToString

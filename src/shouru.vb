@@ -15,11 +15,10 @@ Public Class shouru
         cm.CommandText = "select songnaiyuan from dingnaikehu where xingming=?"
         cm.Parameters.AddWithValue("@xingming", ming)
 
-        ' The delivery person comes from the first customer row with this name; if no row matches,
-        ' reading dr(0) throws before anything is saved.
+        ' The delivery person comes from the first customer row with this name; a payment for a
+        ' name or area with no such row, or with no delivery person, is saved without one.
         dr = cm.ExecuteReader
-        dr.Read()
-        songnaiyuan = dr(0)
+        If dr.Read() AndAlso Not IsDBNull(dr(0)) Then songnaiyuan = dr(0)
         dr.Close()
         Dim beizhu As String
         beizhu = ""

@@ -47,9 +47,9 @@ Public Class songnaichaxun
     ''' quantity in Label5.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' Only the date part of each picker is used; pickers on the 3rd and the 5th give 00:00:01
+        ' Only the date part of each picker is used; pickers on the 3rd and the 5th give 00:00:00
         ' on the 3rd through 23:59:59 on the 5th. The time shown on the pickers has no effect.
-        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 0)
         Dim js As DateTime = New DateTime(Me.DateTimePicker2.Value.Year, Me.DateTimePicker2.Value.Month, Me.DateTimePicker2.Value.Day, 23, 59, 59)
         Try
             Dim name As zhucebiao = New zhucebiao
@@ -113,10 +113,8 @@ Public Class songnaichaxun
             ' open.
             dr = DataAdapter.SelectCommand.ExecuteReader()
             dr.Read()
-            ' SUM over no matching rows returns NULL, and converting DBNull to a String throws.
-            ' The catch then shows the error, the grid shows the empty result, and Label5 keeps
-            ' its old total.
-            sl = dr(0)
+            ' SUM over no matching rows returns NULL, which is shown as 0.
+            sl = If(IsDBNull(dr(0)), 0, dr(0))
             dr.Close()
 
             '显示选择日期时间的数量
@@ -132,7 +130,7 @@ Public Class songnaichaxun
     ''' Lists every delivered record in the date range and shows the total quantity in Label5.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 0)
         Dim js As DateTime = New DateTime(Me.DateTimePicker2.Value.Year, Me.DateTimePicker2.Value.Month, Me.DateTimePicker2.Value.Day, 23, 59, 59)
         Try
             Dim name As zhucebiao = New zhucebiao
@@ -191,7 +189,7 @@ Public Class songnaichaxun
             ' parameters still bind in order.
             dr = DataAdapter.SelectCommand.ExecuteReader()
             dr.Read()
-            sl = dr(0)
+            sl = If(IsDBNull(dr(0)), 0, dr(0))
             dr.Close()
 
             cn.Close()
@@ -207,7 +205,7 @@ Public Class songnaichaxun
     ''' quantity.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 0)
         Dim js As DateTime = New DateTime(Me.DateTimePicker2.Value.Year, Me.DateTimePicker2.Value.Month, Me.DateTimePicker2.Value.Day, 23, 59, 59)
         Try
             Dim name As zhucebiao = New zhucebiao
@@ -259,10 +257,9 @@ Public Class songnaichaxun
             '求和过程
             DataAdapter.SelectCommand.CommandText = "select sum(shuliang) from songnai where shijian>=? and shijian<=? and xingming=? and beizhu='" + beizhu + "'" '根据选择的时间操作 
 
-            ' If no rows match, the sum is NULL and the read below throws into the catch.
             dr = DataAdapter.SelectCommand.ExecuteReader()
             dr.Read()
-            sl = dr(0)
+            sl = If(IsDBNull(dr(0)), 0, dr(0))
             dr.Close()
 
             '显示选择日期时间的数量
@@ -279,7 +276,7 @@ Public Class songnaichaxun
     ''' quantity.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 0)
         Dim js As DateTime = New DateTime(Me.DateTimePicker2.Value.Year, Me.DateTimePicker2.Value.Month, Me.DateTimePicker2.Value.Day, 23, 59, 59)
         Try
             Dim name As zhucebiao = New zhucebiao
@@ -333,7 +330,7 @@ Public Class songnaichaxun
 
             dr = DataAdapter.SelectCommand.ExecuteReader()
             dr.Read()
-            sl = dr(0)
+            sl = If(IsDBNull(dr(0)), 0, dr(0))
             dr.Close()
 
             cn.Close()
@@ -357,7 +354,7 @@ Public Class songnaichaxun
         Dim ry As String
         Dim xm As String
         Dim xqu As String
-        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 0)
         Dim js As DateTime = New DateTime(Me.DateTimePicker2.Value.Year, Me.DateTimePicker2.Value.Month, Me.DateTimePicker2.Value.Day, 23, 59, 59)
 
         Dim DataSet1 As DataSet
@@ -462,7 +459,7 @@ Public Class songnaichaxun
         Dim xm As String
         Dim xqu As String
 
-        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 0)
         Dim js As DateTime = New DateTime(Me.DateTimePicker2.Value.Year, Me.DateTimePicker2.Value.Month, Me.DateTimePicker2.Value.Day, 23, 59, 59)
         Dim DataSet1 As DataSet
         Dim name As zhucebiao = New zhucebiao

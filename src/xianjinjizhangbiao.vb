@@ -8,9 +8,9 @@ Public Class xianjinjizhangbiao
 
     '查询全部
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' The start bound is 00:00:01, so a record stamped exactly at midnight on the start day is
-        ' not returned.
-        Dim d1Mindat As New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        ' The start bound is 00:00:00, so a record stamped exactly at midnight on the start day is
+        ' returned.
+        Dim d1Mindat As New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         ' The end bound is 23:59:59, which takes in the whole end day. If the end date is before
         ' the start date, no row matches.
         Dim d2Maxdat As New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
@@ -49,7 +49,7 @@ Public Class xianjinjizhangbiao
     End Sub
     '查询产品
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim d1Mindat As New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim d1Mindat As New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim d2Maxdat As New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
         Try
@@ -85,9 +85,8 @@ Public Class xianjinjizhangbiao
             myAccessReader = myAccess.SelectCommand.ExecuteReader
             myAccessReader.Read()
             Dim a1 As String
-            ' When no row matches, SUM gives DBNull and this assignment throws; the catch shows
-            ' the error and Label6 keeps its previous text.
-            a1 = myAccessReader(0)
+            ' When no row matches, SUM gives DBNull, which is shown as 0.
+            a1 = If(IsDBNull(myAccessReader(0)), 0, myAccessReader(0))
             myAccessReader.Close()
             Conn.Close()
             Label6.Text = a1
@@ -131,7 +130,7 @@ Public Class xianjinjizhangbiao
     End Sub
     '查询名称
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim d1Mindat As New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim d1Mindat As New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim d2Maxdat As New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
         Try
@@ -165,7 +164,7 @@ Public Class xianjinjizhangbiao
             myAccessReader = myAccess.SelectCommand.ExecuteReader
             myAccessReader.Read()
             Dim a1 As String
-            a1 = myAccessReader(0)
+            a1 = If(IsDBNull(myAccessReader(0)), 0, myAccessReader(0))
             myAccessReader.Close()
             Conn.Close()
             Label6.Text = a1
@@ -176,7 +175,7 @@ Public Class xianjinjizhangbiao
     End Sub
     '查询送奶员
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim d1Mindat As New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim d1Mindat As New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim d2Maxdat As New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
         Try
@@ -209,7 +208,7 @@ Public Class xianjinjizhangbiao
             myAccessReader = myAccess.SelectCommand.ExecuteReader
             myAccessReader.Read()
             Dim a1 As String
-            a1 = myAccessReader(0)
+            a1 = If(IsDBNull(myAccessReader(0)), 0, myAccessReader(0))
             myAccessReader.Close()
             Conn.Close()
             Label6.Text = a1

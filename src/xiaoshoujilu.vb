@@ -73,8 +73,8 @@ Partial Public Class xiaoshoujilu
         namenow = name.name
 
 
-        ' These times span the chosen days from 00:00:01 to 23:59:59.
-        Dim start As New System.DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        ' These times span the chosen days from 00:00:00 to 23:59:59.
+        Dim start As New System.DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim finish As New System.DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
         Dim strstart As String = start.ToString
@@ -99,9 +99,9 @@ Partial Public Class xiaoshoujilu
         Adapter.SelectCommand.CommandText = "select sum(yushu) from dingnaikehu"
         bbb = Adapter.SelectCommand.ExecuteReader
         bbb.Read()
-        ' SUM returns NULL when the table has no rows, and CInt on DBNull throws. A fractional
-        ' total is rounded to even, so 12.5 becomes 12.
-        totalmoney = CInt(bbb.Item(0))
+        ' SUM returns NULL when the table has no rows, which is shown as 0. A fractional total
+        ' is rounded to even, so 12.5 becomes 12.
+        totalmoney = If(IsDBNull(bbb.Item(0)), 0, CInt(bbb.Item(0)))
         '关闭指针
         bbb.Close()
 
@@ -137,7 +137,7 @@ Partial Public Class xiaoshoujilu
         namenow = name.name
 
 
-        Dim start As New System.DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim start As New System.DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim finish As New System.DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
         ' Trim removes surrounding spaces, so a typed area with extra blanks still matches.
@@ -193,7 +193,7 @@ Partial Public Class xiaoshoujilu
         namenow = name.name
 
 
-        Dim start As New System.DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim start As New System.DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim finish As New System.DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
         Dim xiaoqu As String = Trim(ComboBox1.Text)
@@ -235,7 +235,7 @@ Partial Public Class xiaoshoujilu
         Dim gridDataType2 As String
         Dim name As New zhucebiao
         namenow = name.name
-        Dim start As New System.DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        Dim start As New System.DateTime(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim finish As New System.DateTime(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
         Dim xiaoqu As String = Trim(ComboBox1.Text)

@@ -146,16 +146,16 @@ Public Class xiugai
                     ' When several rows share the name, the last row read decides the area,
                     ' address and phone shown.
                     Do While oe.Read()
-                        ComboBox1.Text = CType(oe(0), String)
-                        TextBox3.Text = CType(oe(1), String)
-                        TextBox4.Text = CType(oe(2), String)
+                        ComboBox1.Text = oe(0).ToString
+                        TextBox3.Text = oe(1).ToString
+                        TextBox4.Text = oe(2).ToString
                     Loop
                     oe.Close()
                     shuliang.Text = ""
                     bianhao.Focus()
                 Catch ex As Exception
-                    ' Any read or conversion error, such as a null column, only moves focus to the
-                    ' area box.
+                    ' A null column reads as empty text; any read error only moves focus to the area
+                    ' box.
                     ComboBox1.Focus()
                 End Try
             Else
@@ -249,8 +249,8 @@ Public Class xiugai
         Dim kehu As String = Trim((ComboBox1.Text))
         Dim beizhu As String = ""
         Dim yuangong As String = Trim((ComboBox3.Text))
-        oc.CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,money,zhuangtai,huohao,yingyeyuan,kehu,diqu)values((#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,?,?,?,?,?,?,?)"
-        canshu(oc, beizhu, Me.bianhao.Text, Me.shuliang.Text, TextBox9.Text, TextBox10.Text, TextBox4.Text, kehu, yuangong)
+        oc.CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,[money],zhuangtai,huohao,yingyeyuan,kehu,diqu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,?,?,?,?,?,?,?,?,?)"
+        canshu(oc, beizhu, Me.bianhao.Text, Me.shuliang.Text, TextBox9.Text, TextBox10.Text, piqian, TextBox4.Text, name1, kehu, yuangong)
         oc.ExecuteNonQuery()
         Dim dby As Integer
 
@@ -270,15 +270,13 @@ Public Class xiugai
         Dim xx As String
         xx = abc
         Label19.Text = danjuhao
-        oc.CommandText = ("update danju set hao='" & danjuhao & "'")
+        oc.CommandText = ("update danju set hao=?")
         oc.ExecuteNonQuery()
         oc.CommandText = ("update xiaoshou set danhao='" & danjuhao & "' where kehu=? and zhuangtai='" & weidaying & "'")
         canshu(oc, kehu1)
         oc.ExecuteNonQuery()
 
         Dim yifu As String = "未打印"
-        odc.Close()
-        odc.Dispose()
         PrintDocument2.Print()
         Dim v As Integer
         For v = 0 To 1000
@@ -287,8 +285,10 @@ Public Class xiugai
         Dim zlh As String = "已打印"
         oc.CommandText = "update xiaoshou set zhuangtai='" & zlh & "' where zhuangtai='" & yifu & "'"
         oc.ExecuteNonQuery()
-        oc.CommandText = "delete xiaoshou where zhuangtai='" & yifu & "'"
+        oc.CommandText = "delete from xiaoshou where zhuangtai='" & yifu & "'"
         oc.ExecuteNonQuery()
+        odc.Close()
+        odc.Dispose()
         bianhao.Text = ""
         shuliang.Text = "0"
         ComboBox1.Text = ""
@@ -336,7 +336,7 @@ Public Class xiugai
         canshu(oc, kehu)
         Dim oda As OleDbDataReader = oc.ExecuteReader
         oda.Read()
-        pzongheji = (oda(0))
+        pzongheji = If(IsDBNull(oda(0)), 0D, CDec(oda(0)))
         oda.Close()
         Dim danjia As String = zhuce2.danjia
         Dim shouhuo As String = zhuce2.shouhuo
@@ -381,8 +381,7 @@ Public Class xiugai
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim tishi As Integer
         tishi = 0
-        ' Delivery time, delivery staff and cycle must all be chosen. Numeric boxes are not
-        ' checked, so non-numeric text throws later at CInt.
+        ' Delivery time, delivery staff and cycle must all be chosen.
         If ComboBox2.Text = "" Or ComboBox3.Text = "" Or ComboBox4.Text = "" Then
             MessageBox.Show("信息不完整")
             Exit Sub
@@ -443,6 +442,11 @@ Public Class xiugai
         Else
             xingqiri = "不送"
         End If
+        ' Nothing is deleted until the numbers parse and the weekday cycle has a checked day.
+        If (Trim((ComboBox4.Text)) = "每周七天中选择" And tishi = 0) Or Not IsNumeric(shuliang.Text) Or Not IsNumeric(TextBox2.Text) Or Not IsNumeric(TextBox10.Text) Or Not IsNumeric(TextBox9.Text) Then
+            MessageBox.Show("信息不完整")
+            Exit Sub
+        End If
 
         Dim odc As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
         odc.Open()
@@ -493,9 +497,8 @@ Public Class xiugai
         Dim yong As String = Trim((ComboBox2.Text))
         Dim zhuang As String = "未送"
         Dim zhouqi As String = Trim((ComboBox4.Text))
-        ' Both amounts are rounded to whole numbers before subtracting, using banker's rounding.
-        ' For example, 37.5 and 20 give 38 − 20 = 18.
-        Dim kejizongci As String = CStr(CInt(Me.TextBox10.Text) - CInt(Me.TextBox9.Text))
+        ' The unpaid part keeps the cents. For example, 37.5 and 20 give 17.5.
+        Dim kejizongci As String = CStr(CDec(Me.TextBox10.Text) - CDec(Me.TextBox9.Text))
         Dim qisong As Date = DateTimePicker1.Value
 
         Dim dk As Date
@@ -505,8 +508,7 @@ Public Class xiugai
         ' cycle matched, dk stays at its default date.
         If Trim((ComboBox4.Text)) = "每周七天中选择" Then
             ' / is floating division and CInt rounds. For example, 10 deliveries on 3 weekdays
-            ' gives 10 / 3 × 7 ≈ 23.3, so 23 days. With no weekday checked, tishi is 0: the
-            ' division yields infinity, and CInt throws OverflowException.
+            ' gives 10 / 3 × 7 ≈ 23.3, so 23 days. The check above keeps tishi above 0 here.
             shuliang_L1 = (CInt(TextBox2.Text) / tishi) * 7
             dk = (qisong.AddDays(shuliang_L1))
         ElseIf Trim((ComboBox4.Text)) = "每天一次" Then
@@ -539,8 +541,8 @@ Public Class xiugai
         oc.ExecuteNonQuery()
         Dim b As Integer
         Dim cc As String = (shuliang.Text)
-        ' Walks TextBox2 consecutive calendar days from the start date. A delivery is written only
-        ' on days whose weekday is checked.
+        ' Walks calendar days from the start date. A delivery is written only on days whose
+        ' weekday is checked, until TextBox2 deliveries are written.
         If Trim((ComboBox4.Text)) = "每周七天中选择" Then
             For q = 0 To CInt(TextBox2.Text) - 1
                 Dim tianshu As Date = DateAdd(DateInterval.Day, b, jzrq)
@@ -575,17 +577,19 @@ Public Class xiugai
                     canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
                     oc.ExecuteNonQuery()
                 End If
+                ' A day without delivery does not count toward the TextBox2 deliveries.
+                If Choose(tianshu.DayOfWeek + 1, xingqiri, xingqiyi, xingqier, xingqisan, xingqisi, xingqiwu, xingqiliu) <> "送" Then q = q - 1
                 b = b + 1
             Next
         ElseIf Trim((ComboBox4.Text)) = "每天一次" Then
-            ' The first delivery is dated at the current moment. The loop then adds TextBox2 − 1
+            ' The first delivery is dated on the start date. The loop then adds TextBox2 − 1
             ' more, so TextBox2 rows are written in total. A count of 1 skips the loop.
-            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & Now & "',?,?,?,?,?,?,?,?,?,?)")
+            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & jzrq & "',?,?,?,?,?,?,?,?,?,?)")
             canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
             oc.ExecuteNonQuery()
             ' b starts at 0 and grows before each use, so the loop's first row is one step after
             ' the start date. For every two days, start on the 10th and 4 deliveries, the rows are
-            ' now, the 12th, the 14th and the 16th.
+            ' the 10th, the 12th, the 14th and the 16th.
             For q = 0 To CInt(TextBox2.Text) - 2
                 b = b + 1
                 Dim tianshu As Date = DateAdd(DateInterval.Day, b, jzrq)
@@ -594,7 +598,7 @@ Public Class xiugai
                 oc.ExecuteNonQuery()
             Next
         ElseIf Trim((ComboBox4.Text)) = "两天一次" Then
-            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & Now & "',?,?,?,?,?,?,?,?,?,?)")
+            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & jzrq & "',?,?,?,?,?,?,?,?,?,?)")
             canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
             oc.ExecuteNonQuery()
             For q = 0 To CInt(TextBox2.Text) - 2
@@ -605,7 +609,7 @@ Public Class xiugai
                 oc.ExecuteNonQuery()
             Next
         ElseIf Trim((ComboBox4.Text)) = "三天一次" Then
-            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & Now & "',?,?,?,?,?,?,?,?,?,?)")
+            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & jzrq & "',?,?,?,?,?,?,?,?,?,?)")
             canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
             oc.ExecuteNonQuery()
             For q = 0 To CInt(TextBox2.Text) - 2
@@ -616,10 +620,10 @@ Public Class xiugai
                 oc.ExecuteNonQuery()
             Next
         End If
-        ' Money is owed only when paid is below the amount. The difference of the whole-number
-        ' amounts is recorded as receivable.
-        If CInt(TextBox9.Text) < CInt(TextBox10.Text) Then
-            Dim a As String = CStr(CInt(TextBox10.Text) - CInt(TextBox9.Text))
+        ' Money is owed only when paid is below the amount. The difference is recorded as
+        ' receivable.
+        If CDec(TextBox9.Text) < CDec(TextBox10.Text) Then
+            Dim a As String = CStr(CDec(TextBox10.Text) - CDec(TextBox9.Text))
             oc.CommandText = ("insert into yingshou(shijian,xiangmu,[money],kehu)values(' " & Now & " ',?,?,?)")
             canshu(oc, Me.bianhao.Text & " ", a, TextBox1.Text)
             oc.ExecuteNonQuery()

@@ -39,9 +39,9 @@ Public Class yingshoukuan
             dataadapter.SelectCommand = New OleDbCommand
             dataadapter.SelectCommand.Connection = connection
             Dim ds As New DataSet
-            ' The range runs from 00:00:01 on the first picked day to 23:59:59 on the second. For
-            ' example, picking 3rd to 5th covers 3rd 00:00:01 through 5th 23:59:59.
-            Dim date1 As Date = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            ' The range runs from 00:00:00 on the first picked day to 23:59:59 on the second. For
+            ' example, picking 3rd to 5th covers 3rd 00:00:00 through 5th 23:59:59.
+            Dim date1 As Date = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             Dim date2 As Date = New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
             ' Dates are inlined as Jet #...# literals, while the customer goes in as the
@@ -53,7 +53,7 @@ Public Class yingshoukuan
 
             ' This reuses the same command, so the customer parameter added above still fills this
             ' ?. The total then covers the same customer and date range as the grid.
-            dataadapter.SelectCommand.CommandText = "select sum(money) from yingshou where shijian>=#" & date1 & "# and shijian<=#" & date2 & "# and kehu=?"
+            dataadapter.SelectCommand.CommandText = "select sum([money]) from yingshou where shijian>=#" & date1 & "# and shijian<=#" & date2 & "# and kehu=?"
             ' The connection was opened explicitly, so it is still open after Fill, which
             ' ExecuteReader requires.
             Dim dr1 As OleDbDataReader = dataadapter.SelectCommand.ExecuteReader()
@@ -82,7 +82,7 @@ Public Class yingshoukuan
             dataadapter.SelectCommand = New OleDbCommand
             dataadapter.SelectCommand.Connection = connection
             Dim ds As New DataSet
-            Dim date1 As Date = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+            Dim date1 As Date = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
             Dim date2 As Date = New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
             Dim ss As String = "挂账"
             dataadapter.SelectCommand.CommandText = "select id as 记录号,shijian AS 时间,kehu as 客户名称,xiangmu as 项目名称,[money] as 金额 from yingshou where shijian>=#" & date1 & "# and shijian<=#" & date2 & "#"
@@ -108,6 +108,8 @@ Public Class yingshoukuan
                 MessageBox.Show("请输入记录号！")
                 Exit Sub
             End If
+            ' A non-numeric record number makes CInt throw, and the Catch below reports it.
+            Dim id As Integer = CInt(TextBox4.Text)
             Dim connection As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             connection.Open()
             Dim strname As String
@@ -116,8 +118,6 @@ Public Class yingshoukuan
             command.Connection = connection
             Dim aaa, ss As String
             aaa = "现金" : ss = "挂账"
-            ' A non-numeric record number makes CInt throw, and the Catch below reports it.
-            Dim id As Integer = CInt(TextBox4.Text)
             command.CommandText = "delete from yingshou where id=" & id & ""
             ' The delete runs at once with no confirmation, and the grid is not reloaded
             ' afterward.

@@ -16,9 +16,9 @@ Public Class zantingjilu
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim riqi1 As Date
-        ' The range runs from 00:00:01 on the first picker's day to 23:59:59 on the second
+        ' The range runs from 00:00:00 on the first picker's day to 23:59:59 on the second
         ' picker's day, both ends included. The time part of each picker is dropped.
-        riqi1 = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        riqi1 = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim riqi2 As Date
         riqi2 = New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
@@ -57,7 +57,7 @@ Public Class zantingjilu
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim riqi1 As Date
-        riqi1 = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 1)
+        riqi1 = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         Dim riqi2 As Date
         riqi2 = New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 

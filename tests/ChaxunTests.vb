@@ -39,6 +39,9 @@ Public Class ChaxunTests
         Assert.Equal(Paixu("张三", "李四", "王二"), Lie(f.DataGrid1.DataSource, "姓名"))
         Assert.Equal("共：3个客户", f.Label3.Text)
         Assert.Equal("剩余数量：35", f.Label1.Text)
+        Sql("delete from dingnaikehu")
+        f.Button1.PerformClick()
+        Assert.Equal({"共：0个客户", "剩余数量：0"}, {f.Label3.Text, f.Label1.Text})
     End Sub
 
     <Fact>
@@ -91,6 +94,9 @@ Public Class ChaxunTests
         f.Button2.PerformClick()
         Assert.Equal({"张三"}, Lie(f.DataGridView1.DataSource, "姓名"))
         Assert.Equal("2", f.Label5.Text)
+        f.ComboBox1.Text = "赵六"
+        Assert.Empty(Dianji(Sub() f.Button2.PerformClick()))
+        Assert.Equal("0", f.Label5.Text)
         f.ComboBox2.Text = "李四"
         f.Button3.PerformClick()
         Assert.Equal({"刘七"}, Lie(f.DataGridView1.DataSource, "送奶员"))
@@ -124,6 +130,9 @@ Public Class ChaxunTests
         Assert.Equal(Paixu("刘七", "王五"), Liebiao(f.ComboBox3))
         f.Button1.PerformClick()
         Assert.Equal(Paixu("塑料箱", "玻璃瓶"), Lie(f.DataGrid1.DataSource, "型号名称"))
+        f.ComboBox1.Text = "奶桶"
+        Assert.Empty(Dianji(Sub() f.Button2.PerformClick()))
+        Assert.Equal("0", f.Label6.Text)
         f.ComboBox1.Text = "奶箱"
         f.Button2.PerformClick()
         Assert.Equal({"刘七"}, Lie(f.DataGrid1.DataSource, "送奶员"))

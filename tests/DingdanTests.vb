@@ -71,6 +71,12 @@ Public Class DingdanTests
         K(Of TextBox)(f, "TextBox1").Text = "李四"
         Huiche(K(Of TextBox)(f, "TextBox1"))
         Assert.Same(K(Of ComboBox)(f, "ComboBox1"), f.ActiveControl)
+        ' A customer saved elsewhere without address and phone is still found.
+        Sql("insert into dingnaikehu(xingming,xiaoqu,xiangmu) values('赵六','西区','酸奶')")
+        K(Of TextBox)(f, "TextBox1").Text = "赵六"
+        Huiche(K(Of TextBox)(f, "TextBox1"))
+        Assert.Equal({"西区", ""}, {K(Of ComboBox)(f, "ComboBox1").Text, K(Of TextBox)(f, "TextBox3").Text})
+        Assert.Same(K(Of TextBox)(f, "bianhao"), f.ActiveControl)
     End Sub
 
     <Theory>
@@ -92,14 +98,14 @@ Public Class DingdanTests
     <InlineData("genghuan", "奶品更换")>
     Public Sub SaveWritesOrderHistoryDeliveriesAndReceivable(ByVal ming As String, ByVal leibie As String)
         Dim f As Form = Kai(ming)
-        Tianxie(f, "两天一次", 4, "20")
+        Tianxie(f, "两天一次", 4, "19.5")
         Assert.Empty(Dianji(Sub() K(Of Button)(f, "Button2").PerformClick()))
         Dim naipin As String = If(ming = "xiugai", "酸奶", "鲜奶")
         Dim dingdan As DataTable = Sql("select * from dingnaikehu where xingming='张三' and xiangmu=?", naipin)
         Assert.Equal(1, dingdan.Rows.Count)
         Dim hang As DataRow = dingdan.Rows(0)
         Assert.Equal(Jintian.AddDays(8), CDate(hang("jzrq")).Date)
-        Assert.Equal({4L, 8L, 28L, 20L, 8L}, {hang("yucishu"), hang("yushu"), hang("money"), hang("yifu"), hang("weifu")}.Select(Function(z) CLng(z)).ToArray())
+        Assert.Equal({4D, 8D, 28D, 19.5D, 8.5D}, {hang("yucishu"), hang("yushu"), hang("money"), hang("yifu"), hang("weifu")}.Select(Function(z) CDec(z)).ToArray())
         Assert.Equal("东区", hang("xiaoqu"))
         Assert.Equal("王五", hang("songnaiyuan"))
         Assert.Equal(1L, Yige("select count(*) from meizhou where kehu='张三'"))
@@ -108,7 +114,7 @@ Public Class DingdanTests
         If ming = "xiugai" Then riqi = riqi.Where(Function(r) CDate(r(0)) >= Jintian)
         Assert.Equal({Jintian, Jintian.AddDays(2), Jintian.AddDays(4), Jintian.AddDays(6)}, riqi.Select(Function(r) CDate(r(0)).Date).ToArray())
         Assert.All(riqi, Sub(r) Assert.Equal("未送", r(1)))
-        Assert.Equal(8L, CLng(Yige("select [money] from yingshou where kehu='张三'")))
+        Assert.Equal(8.5D, CDec(Yige("select [money] from yingshou where kehu='张三'")))
         ' The old 酸奶 order stays for a new order; renewal and change replace it and its deliveries from today on.
         Assert.Equal(If(ming = "liudongjiayou", 1L, 0L), Yige("select count(*) from dingnaikehu where xiangmu='酸奶' and yucishu=10"))
         Assert.Equal(If(ming = "liudongjiayou", 10L, 5L), Yige("select count(*) from songnai where xiangmu='酸奶' and shuliang=1"))
@@ -126,19 +132,32 @@ Public Class DingdanTests
             K(Of TextBox)(f, "TextBox6").Text = ""
             Assert.Equal({"信息不完整"}, Dianji(Sub() K(Of Button)(f, "Button2").PerformClick()))
         End If
+        ' A weekday cycle with no day checked, or a count that is not a number, deletes nothing.
+        If ming = "genghuan" Then K(Of TextBox)(f, "TextBox6").Text = "酸奶"
+        K(Of ComboBox)(f, "ComboBox4").Text = "每周七天中选择"
+        For Each i As Integer In Enumerable.Range(1, 7)
+            K(Of CheckBox)(f, "CheckBox" & i).Checked = False
+        Next
+        Assert.Equal({"信息不完整"}, Dianji(Sub() K(Of Button)(f, "Button2").PerformClick()))
+        K(Of CheckBox)(f, "CheckBox1").Checked = True
+        K(Of TextBox)(f, "TextBox2").Text = ""
+        Assert.Equal({"信息不完整"}, Dianji(Sub() K(Of Button)(f, "Button2").PerformClick()))
         Assert.Equal(0L, Yige("select count(*) from jilu"))
         Assert.Equal(1L, Yige("select count(*) from dingnaikehu"))
+        Assert.Equal(10L, Yige("select count(*) from songnai"))
     End Sub
 
     <Theory>
     <MemberData(NameOf(Pingmu))>
     Public Sub EachCycleSetsEndDateAndDeliveryDays(ByVal ming As String)
         Dim f As Form = Kai(ming)
-        Dim zhouyisan As Func(Of Date, Boolean) = Function(d) d.DayOfWeek = DayOfWeek.Monday OrElse d.DayOfWeek = DayOfWeek.Wednesday
-        For Each li In {("每天一次", 3, 3, {0, 1, 2}), ("三天一次", 3, 9, {0, 3, 6}),
-                        ("每周七天中选择", 7, 24, Enumerable.Range(0, 7).Where(Function(i) zhouyisan(Jintian.AddDays(i))).ToArray())}
+        ' The order starts tomorrow; seven deliveries on Mondays and Wednesdays take the first seven such days.
+        Dim zhouyisan As Func(Of Integer, Boolean) = Function(i) Jintian.AddDays(i).DayOfWeek = DayOfWeek.Monday OrElse Jintian.AddDays(i).DayOfWeek = DayOfWeek.Wednesday
+        For Each li In {("每天一次", 3, 4, {1, 2, 3}), ("三天一次", 3, 10, {1, 4, 7}),
+                        ("每周七天中选择", 7, 25, Enumerable.Range(1, 30).Where(zhouyisan).Take(7).ToArray())}
             Sql("delete from songnai where xiangmu='鲜奶' or shijian>=?; delete from dingnaikehu where xiangmu='鲜奶'", Jintian)
             Tianxie(f, li.Item1, li.Item2, "100")
+            K(Of DateTimePicker)(f, "DateTimePicker1").Value = Jintian.AddDays(1).AddHours(8)
             For Each i As Integer In Enumerable.Range(1, 7)
                 K(Of CheckBox)(f, "CheckBox" & i).Checked = (i = 1 OrElse i = 3)
             Next
@@ -166,5 +185,27 @@ Public Class DingdanTests
         Tianxie(f, "每天一次", 30, "100")
         Dianji(Sub() K(Of Button)(f, "Button2").PerformClick())
         Assert.True(mo() > kong)
+    End Sub
+
+    <Theory>
+    <MemberData(NameOf(Pingmu))>
+    Public Sub HiddenSaleButtonRecordsAPrintedSaleAndNumbersReceiptsInTurn(ByVal ming As String)
+        Dim f As Form = Kai(ming)
+        Dim dayin As PrintDocument = CType(f.GetType().GetProperty("PrintDocument2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), PrintDocument)
+        Dim an As Action(Of String) = Sub(anniu)
+                                          dayin.PrintController = New PreviewPrintController
+                                          GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(K(Of Button)(f, anniu), {EventArgs.Empty})
+                                      End Sub
+        For Each hao As Integer In {1, 2}
+            Tianxie(f, "每天一次", 10, "70")
+            an("Button3")
+            Assert.EndsWith("0" & hao, K(Of Label)(f, "Label19").Text)
+            Assert.Equal(CLng(hao), Yige("select hao from danju"))
+        Next
+        Dim hang As DataRow = Sql("select * from xiaoshou").Rows(1)
+        Assert.Equal({"东区", "已打印", K(Of Label)(f, "Label19").Text, "70"}, {hang("kehu"), hang("zhuangtai"), hang("danhao"), CStr(hang("money"))})
+        ' Reprinting when the area box is empty finds no unprinted sale and prints a zero total.
+        an("Button1")
+        Assert.Equal(0L, Yige("select count(*) from xiaoshou where zhuangtai<>'已打印'"))
     End Sub
 End Class

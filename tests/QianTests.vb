@@ -26,6 +26,11 @@ Public Class QianTests
         Assert.Equal(Jintian, CDate(hang("shijian")).Date)
         Assert.Equal(1, CType(f.DataGridView1.DataSource, DataTable).Rows.Count)
         Assert.Equal("", f.TextBox1.Text)
+        ' A payment for an area, which no customer row names, is kept without a courier.
+        f.ComboBox1.Text = "东区"
+        f.TextBox1.Text = "30"
+        f.Button1.PerformClick()
+        Assert.Equal(DBNull.Value, Yige("select songnaiyuan from shoukuan where xiaoqu='东区'"))
         f.Button2.PerformClick()
         Assert.Contains(Application.OpenForms.Cast(Of Form), Function(x) TypeOf x Is shoukuanchaxun)
     End Sub
@@ -51,8 +56,9 @@ Public Class QianTests
 
     <Fact>
     Public Sub AccountSummaryOfHistoryUnpaidAndIncome()
+        ' Rows stamped at midnight; the one on the first day of the range counts.
         For Each j In {(0, 30), (-1, 12), (-10, 100)}
-            Sql("insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang) values(?,'酸奶','张三','','订奶',?,10)", Jintian.AddDays(j.Item1).AddHours(9), j.Item2)
+            Sql("insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang) values(?,'酸奶','张三','','订奶',?,10)", Jintian.AddDays(j.Item1), j.Item2)
         Next
         Sql("insert into shouru(shijian,mon) values(?,15)", Jintian.AddHours(9))
         Dim f As leibieshezhi = Dakai(Of leibieshezhi)()

@@ -30,19 +30,22 @@ Public Class ZantingTests
 
     <Fact>
     Public Sub PauseOneProductMovesEndDateAndRemovesItsDeliveries()
+        ' The customer's other product ends later; the pause moves the paused product's own end date.
+        Sql("update dingnaikehu set jzrq=? where xingming='张三' and xiangmu='酸奶'", Jintian.AddDays(20))
         Dim f As bianma = Dakai(Of bianma)()
         Assert.Equal({"请输入正确的客户姓名"}, Dianji(Sub() f.Button2.PerformClick()))
         f.TextBox1.Text = "张三"
-        f.TextBox4.Text = "酸奶"
+        f.TextBox4.Text = "鲜奶"
         f.DateTimePicker4.Value = Jintian.AddDays(2)
         f.DateTimePicker1.Value = f.DateTimePicker1.Value.AddDays(5)
         Assert.Equal({"暂停成功"}, Dianji(Sub() f.Button2.PerformClick()))
-        Dim hang As DataRow = Dingdan("张三", "酸奶")
+        Dim hang As DataRow = Dingdan("张三", "鲜奶")
         Assert.Equal("暂停", hang("zhuangtai"))
-        Assert.Equal({Jintian.AddDays(5), Jintian.AddDays(6), Jintian.AddDays(15)}, {hang("tixing"), hang("qisong"), hang("jzrq")}.Select(Function(z) CDate(z).Date).ToArray())
-        Assert.Equal("正常", Dingdan("张三", "鲜奶")("zhuangtai"))
-        Assert.Equal(Jintian.AddDays(1), CDate(Yige("select max(shijian) from songnai where xingming='张三' and xiangmu='酸奶'")).Date)
-        Assert.Equal(10L, Yige("select count(*) from songnai where xingming='张三' and xiangmu='鲜奶'"))
+        ' Paused from day 2 to day 5, the end date moves three days.
+        Assert.Equal({Jintian.AddDays(5), Jintian.AddDays(6), Jintian.AddDays(13)}, {hang("tixing"), hang("qisong"), hang("jzrq")}.Select(Function(z) CDate(z).Date).ToArray())
+        Assert.Equal("正常", Dingdan("张三", "酸奶")("zhuangtai"))
+        Assert.Equal(Jintian.AddDays(1), CDate(Yige("select max(shijian) from songnai where xingming='张三' and xiangmu='鲜奶'")).Date)
+        Assert.Equal(10L, Yige("select count(*) from songnai where xingming='张三' and xiangmu='酸奶'"))
         Dim jilu As DataRow = Sql("select * from jilu").Rows(0)
         Assert.Equal({"张三", "暂停", Jintian.AddDays(5).ToString("yyyyMd")}, {jilu("kehu"), jilu("leibie"), jilu("zantingzhi")})
     End Sub
@@ -70,6 +73,7 @@ Public Class ZantingTests
             Assert.Equal({Jintian.AddDays(3), Jintian.AddDays(4), Jintian.AddDays(13)}, {hang("tixing"), hang("qisong"), hang("jzrq")}.Select(Function(z) CDate(z).Date).ToArray())
         Next
         Assert.Equal(Jintian.AddDays(10), CDate(Dingdan("赵六", "酸奶")("jzrq")).Date)
+        Assert.Equal({"正常", Jintian.AddDays(10).ToString()}, {Dingdan("张三", "鲜奶")("zhuangtai"), CDate(Dingdan("张三", "鲜奶")("jzrq")).Date.ToString()})
         f.CheckBox8.Checked = True
         Dianji(Sub() f.Button5.PerformClick())
         Assert.Equal(Jintian.AddDays(13), CDate(Dingdan("赵六", "酸奶")("jzrq")).Date)
