@@ -32,6 +32,10 @@ Public Class DingdanTests
         Return CType(f.Controls.Find(ming, True)(0), T)
     End Function
 
+    Private Shared Function Dayinji(ByVal f As Form) As PrintDocument
+        Return CType(f.GetType().GetProperty("PrintDocument2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), PrintDocument)
+    End Function
+
     ''' <summary>Fills the order as a user does: name, product, quantity, price, count, Enter on the amount, paid.</summary>
     Private Shared Sub Tianxie(ByVal f As Form, ByVal zhouqi As String, ByVal cishu As Integer, ByVal yifu As String)
         K(Of TextBox)(f, "TextBox1").Text = "张三"
@@ -173,7 +177,7 @@ Public Class DingdanTests
     <MemberData(NameOf(Pingmu))>
     Public Sub PrintRendersTheReceiptOfTheLastSave(ByVal ming As String)
         Dim f As Form = Kai(ming)
-        Dim dayin As PrintDocument = CType(f.GetType().GetProperty("PrintDocument2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), PrintDocument)
+        Dim dayin As PrintDocument = Dayinji(f)
         Dim mo As Func(Of Integer) = Function()
                                          Dim yulan As New PreviewPrintController
                                          dayin.PrintController = yulan
@@ -191,7 +195,7 @@ Public Class DingdanTests
     <MemberData(NameOf(Pingmu))>
     Public Sub HiddenSaleButtonRecordsAPrintedSaleAndNumbersReceiptsInTurn(ByVal ming As String)
         Dim f As Form = Kai(ming)
-        Dim dayin As PrintDocument = CType(f.GetType().GetProperty("PrintDocument2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), PrintDocument)
+        Dim dayin As PrintDocument = Dayinji(f)
         Dim an As Action(Of String) = Sub(anniu)
                                           dayin.PrintController = New PreviewPrintController
                                           GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(K(Of Button)(f, anniu), {EventArgs.Empty})
