@@ -99,29 +99,29 @@ Public Class zhucebiao
     ''' <summary>
     ''' Stored under key qianxiang with value name lpt; lpt reads the same pair.
     ''' </summary>
-    Public Function setlpt(ByVal rukua As String) As String
+    Public Function setlpt(ByVal lpt As String) As String
         Dim A As RegistryKey
         A = Registry.CurrentUser.OpenSubKey("huiyuan\\qianxiang", True)
-        A.SetValue("lpt", rukua)
+        A.SetValue("lpt", lpt)
         A.Close()
     End Function
 
     ''' <summary>
     ''' Stored under key guxian with value name com; com reads it back.
     ''' </summary>
-    Public Function setcom(ByVal rukuaa As String) As String
+    Public Function setcom(ByVal com As String) As String
         Dim A As RegistryKey
         A = Registry.CurrentUser.OpenSubKey("huiyuan\\guxian", True)
-        A.SetValue("com", rukuaa)
+        A.SetValue("com", com)
         A.Close()
     End Function
     ''' <summary>
     ''' Stored under key shouhuo with value name yuangong; shouhuo reads it back.
     ''' </summary>
-    Public Function setshouhuo(ByVal rukuaaa As String) As String
+    Public Function setshouhuo(ByVal shouhuo As String) As String
         Dim A As RegistryKey
         A = Registry.CurrentUser.OpenSubKey("huiyuan\\shouhuo", True)
-        A.SetValue("yuangong", rukuaaa)
+        A.SetValue("yuangong", shouhuo)
         A.Close()
     End Function
 
@@ -153,10 +153,10 @@ Public Class zhucebiao
         Return str
     End Function
 
-    Public Function setbaojing(ByVal name As String) As String
+    Public Function setbaojing(ByVal baojing As String) As String
         Dim A As RegistryKey
         A = Registry.CurrentUser.OpenSubKey("huiyuan\\bb", True)
-        A.SetValue("bj", name)
+        A.SetValue("bj", baojing)
         A.Close()
     End Function
     Public Function baojing() As String
@@ -167,10 +167,10 @@ Public Class zhucebiao
         A.Close()
         Return str
     End Function
-    Public Function setfangshi(ByVal name As String) As String
+    Public Function setfangshi(ByVal fangshi As String) As String
         Dim A As RegistryKey
         A = Registry.CurrentUser.OpenSubKey("huiyuan\\fangshi", True)
-        A.SetValue("fangshi", name)
+        A.SetValue("fangshi", fangshi)
         A.Close()
     End Function
     Public Function fangshi() As String
@@ -185,10 +185,10 @@ Public Class zhucebiao
     ''' The value name fangshi is reused here, but under key shengri, so it stays apart from the
     ''' fangshi setting.
     ''' </summary>
-    Public Function setshengri(ByVal name As String) As String
+    Public Function setshengri(ByVal shengri As String) As String
         Dim A As RegistryKey
         A = Registry.CurrentUser.OpenSubKey("huiyuan\\shengri", True)
-        A.SetValue("fangshi", name)
+        A.SetValue("fangshi", shengri)
         A.Close()
     End Function
     Public Function shengri() As String
@@ -202,10 +202,10 @@ Public Class zhucebiao
     ''' <summary>
     ''' Shares key huiyuan\jibie with the tier thresholds that zhekou reads.
     ''' </summary>
-    Public Function setjibie(ByVal name As String) As String
+    Public Function setjibie(ByVal jibie As String) As String
         Dim A As RegistryKey
         A = Registry.CurrentUser.OpenSubKey("huiyuan\\jibie", True)
-        A.SetValue("jibie", name)
+        A.SetValue("jibie", jibie)
         A.Close()
     End Function
     Public Function jibie() As String
