@@ -34,9 +34,9 @@ Public Class shangpin
             comm.CommandText = "select DISTINCT leibie from kucun"
             Rdr = comm.ExecuteReader()
             While Rdr.Read()
-                Dim Myndoe As New TreeNode
-                Myndoe.Text = Rdr(0).ToString
-                TreeView1.Nodes.Add(Myndoe)
+                Dim Mynode As New TreeNode
+                Mynode.Text = Rdr(0).ToString
+                TreeView1.Nodes.Add(Mynode)
             End While
             Rdr.Close()
 
@@ -72,14 +72,14 @@ Public Class shangpin
             Dim ds As DataSet
             Dim leibieconn As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             leibieconn.Open()
-            Dim selelibie As String
-            selelibie = TreeView1.SelectedNode.Text
+            Dim selleibie As String
+            selleibie = TreeView1.SelectedNode.Text
             adapt = New OleDbDataAdapter
             adapt.SelectCommand = New OleDbCommand
             adapt.SelectCommand.Connection = leibieconn
             ds = New DataSet
             adapt.SelectCommand.CommandText = "select tiaoma as 条码,xiangmu as 名称,guige as 规格,shuliang as 库存数量,shoujia as 售价 from kucun where leibie=?"
-            adapt.SelectCommand.Parameters.AddWithValue("@leibie", selelibie)
+            adapt.SelectCommand.Parameters.AddWithValue("@leibie", selleibie)
             adapt.Fill(ds, "kucun")
             DataGridView1.DataSource = ds.Tables("kucun")
             leibieconn.Close()

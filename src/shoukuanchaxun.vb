@@ -164,17 +164,17 @@ Public Class shoukuanchaxun
         comm_read.SelectCommand.Connection = conn1
         '添加xiaoqu字段的不重复内容到combobox1
         comm_read.SelectCommand.CommandText = "select DISTINCT xiaoqu from shoukuan ORDER BY xiaoqu"
-        Dim ReadDateSet1 As New DataSet()
-        comm_read.Fill(ReadDateSet1, "shoukuan")
+        Dim ReadDataSet1 As New DataSet()
+        comm_read.Fill(ReadDataSet1, "shoukuan")
         ' Binding fills the list and selects its first entry, so clicking Button2 before picking
         ' an area filters by the first area in sorted order.
-        ComboBox1.DataSource = ReadDateSet1.Tables("shoukuan")
+        ComboBox1.DataSource = ReadDataSet1.Tables("shoukuan")
         ComboBox1.DisplayMember = "xiaoqu"
         '添加songnaiyuan字段的不重复内容到combobox2
         comm_read.SelectCommand.CommandText = "select DISTINCT songnaiyuan from shoukuan ORDER BY songnaiyuan"
-        Dim ReadDateset2 As New DataSet()
-        comm_read.Fill(ReadDateset2, "shoukuan")
-        ComboBox2.DataSource = ReadDateset2.Tables("shoukuan")
+        Dim ReadDataSet2 As New DataSet()
+        comm_read.Fill(ReadDataSet2, "shoukuan")
+        ComboBox2.DataSource = ReadDataSet2.Tables("shoukuan")
         ComboBox2.DisplayMember = "songnaiyuan"
         '--------------------创建Select命令完毕-------------
         '关闭数据库

@@ -186,8 +186,8 @@ Public Class xianjinjizhangbiao
             Conn.Open()
             Dim Cmd As New OleDbCommand
             Cmd.Connection = Conn
-            Dim name As String, dropmc As String, dropsonai As String
-            dropsonai = Trim(ComboBox3.Text)
+            Dim name As String, dropmc As String, dropsongnai As String
+            dropsongnai = Trim(ComboBox3.Text)
             dropmc = Trim(ComboBox1.Text)
             name = Trim(ComboBox2.Text)
             Dim myAccess As OleDbDataAdapter = New OleDbDataAdapter
@@ -199,7 +199,7 @@ Public Class xianjinjizhangbiao
             myAccess.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 类别,guige as 型号名称,shuliang as 数量,songnaiyuan as 送奶员,beizhu as 备注 from huishou where shijian>=#" & d1Mindat & "# and shijian<=#" & d2Maxdat & "# and songnaiyuan=?"
             ' Only the delivery person filters this query; the category and model drop-downs do
             ' not narrow it.
-            myAccess.SelectCommand.Parameters.AddWithValue("?", dropsonai)
+            myAccess.SelectCommand.Parameters.AddWithValue("?", dropsongnai)
             myAccess.Fill(myDataSet, "huishou")
             DataGrid1.DataSource = myDataSet.Tables("huishou")
             '统计
