@@ -7,9 +7,9 @@ Public Class leibieshezhi
         Dim con As OleDbConnection
         Dim da As OleDbDataAdapter
         Dim ds As DataSet
-        Dim ds1 As OleDbDataReader
-        Dim ds2 As OleDbDataReader
-        Dim connstr As String
+        Dim dr1 As OleDbDataReader
+        Dim dr2 As OleDbDataReader
+        Dim s1 As String
         Dim k As Decimal
         Dim g As Decimal
         Dim sj1 As Date                          '开始时间
@@ -32,7 +32,7 @@ Public Class leibieshezhi
         ' at 23:59:59 of the last.
         sj1 = New Date(DateTimePicker1.Value.Year, DateTimePicker1.Value.Month, DateTimePicker1.Value.Day, 0, 0, 0)
         sj2 = New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
-        connstr = sj1.ToString
+        s1 = sj1.ToString
         s2 = sj2.ToString
         s3 = "正常"
         ' Jet OLE DB binds the ? placeholders by position, not by name, so the two parameters must
@@ -45,26 +45,26 @@ Public Class leibieshezhi
         ' The same command is reused, so the two date parameters added above still bind here; each
         ' later query needs exactly two placeholders in that order.
         da.SelectCommand.CommandText = "select sum(mon) from jilu where shijian>=? and shijian<=?"
-        ds1 = da.SelectCommand.ExecuteReader
-        ds1.Read()
+        dr1 = da.SelectCommand.ExecuteReader
+        dr1.Read()
         ' SUM over no matching rows gives DBNull, so the total falls back to 0.
-        If IsDBNull(ds1.Item(0)) Then k = 0 Else k = ds1.Item(0) '读取金额
+        If IsDBNull(dr1.Item(0)) Then k = 0 Else k = dr1.Item(0) '读取金额
         k = FormatNumber(k, 2)                '显示保留两位小数
-        ds1.Close()
+        dr1.Close()
         da.SelectCommand.CommandText = "select sum(weifu) from dingnaikehu where lrsj>=? and lrsj<=?"
-        ds2 = da.SelectCommand.ExecuteReader
-        ds2.Read()
-        If IsDBNull(ds2.Item(0)) Then g = 0 Else g = ds2.Item(0) '读取金额
-        ds2.Close()
+        dr2 = da.SelectCommand.ExecuteReader
+        dr2.Read()
+        If IsDBNull(dr2.Item(0)) Then g = 0 Else g = dr2.Item(0) '读取金额
+        dr2.Close()
         Try
             da.SelectCommand.CommandText = "select sum(mon) from shouru where shijian>=? and shijian<=?"
-            ds1 = da.SelectCommand.ExecuteReader
-            ds1.Read()
+            dr1 = da.SelectCommand.ExecuteReader
+            dr1.Read()
             ' With no rows this value is DBNull, its conversion throws, and the Catch sets the
             ' income to 0.
-            z = ds1.Item(0)                           '读取金额
+            z = dr1.Item(0)                           '读取金额
             z = FormatNumber(z, 2)                '显示保留两位小数
-            ds1.Close()
+            dr1.Close()
         Catch ex
             z = 0
         End Try

@@ -84,7 +84,7 @@ Public Class shouru
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim shouru As New 至赢奶站配送管理系统.shoukuanchaxun
-        shouru.Show()
+        Dim chaxun As New 至赢奶站配送管理系统.shoukuanchaxun
+        chaxun.Show()
     End Sub
 End Class

@@ -52,7 +52,7 @@ Partial Public Class xiaoshoujilu
         Dim totalsum As Integer '客户总数
         Dim ds As DataSet '数据集对象
 
-        Dim totalmoney As Integer
+        Dim totalyushu As Integer
 
         Dim Adapter As OleDbDataAdapter
         '对象初始化
@@ -101,13 +101,13 @@ Partial Public Class xiaoshoujilu
         bbb.Read()
         ' SUM returns NULL when the table has no rows, which is shown as 0. A fractional total
         ' is rounded to even, so 12.5 becomes 12.
-        totalmoney = If(IsDBNull(bbb.Item(0)), 0, CInt(bbb.Item(0)))
+        totalyushu = If(IsDBNull(bbb.Item(0)), 0, CInt(bbb.Item(0)))
         '关闭指针
         bbb.Close()
 
         ' Only this button sets the remaining-quantity total. The area and name searches leave the
         ' last value showing.
-        Label1.Text = "剩余数量：" & totalmoney
+        Label1.Text = "剩余数量：" & totalyushu
 
         '断开连接，关闭disconnect stream
         connection.Close()

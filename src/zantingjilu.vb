@@ -25,24 +25,24 @@ Public Class zantingjilu
         Try
             ' This registry read sits inside the Try. If the huiyuan\name key is missing, the
             ' query ends with a message box before the database is opened.
-            Dim ximin As zhucebiao = New zhucebiao
-            Dim aa As String = ximin.name
+            Dim zhuce As zhucebiao = New zhucebiao
+            Dim aa As String = zhuce.name
             Dim conn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             '打开连接
             conn.Open()
             Dim cl As New OleDbCommand
             cl.Connection = conn
-            Dim ds As New OleDbDataAdapter
-            ds.SelectCommand = New OleDbCommand
-            ds.SelectCommand.Connection = conn
+            Dim da As New OleDbDataAdapter
+            da.SelectCommand = New OleDbCommand
+            da.SelectCommand.Connection = conn
             Dim mydataset As New DataSet
-            ds.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 奶品,kehu as 客户,leibie as 业务备注,mon as 金额,shuliang as 数量,zantingzhi as 暂停截止时间 from jilu where shijian>=? and shijian<=? and kehu=?"
+            da.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 奶品,kehu as 客户,leibie as 业务备注,mon as 金额,shuliang as 数量,zantingzhi as 暂停截止时间 from jilu where shijian>=? and shijian<=? and kehu=?"
             ' OleDb binds ? placeholders by position, not by name. These Add calls must stay in
             ' the same order as the ? marks in the SQL.
-            ds.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = riqi1
-            ds.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = riqi2
-            ds.SelectCommand.Parameters.Add("?", OleDbType.VarWChar).Value = TextBox1.Text
-            ds.Fill(mydataset, "jilu")
+            da.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = riqi1
+            da.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = riqi2
+            da.SelectCommand.Parameters.Add("?", OleDbType.VarWChar).Value = TextBox1.Text
+            da.Fill(mydataset, "jilu")
             DataGridView1.DataSource = mydataset.Tables("jilu")
             conn.Close()
         Catch ex As Exception
@@ -62,21 +62,21 @@ Public Class zantingjilu
         riqi2 = New Date(DateTimePicker2.Value.Year, DateTimePicker2.Value.Month, DateTimePicker2.Value.Day, 23, 59, 59)
 
         Try
-            Dim ximin As zhucebiao = New zhucebiao
-            Dim aa As String = ximin.name
+            Dim zhuce As zhucebiao = New zhucebiao
+            Dim aa As String = zhuce.name
             Dim conn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             '打开连接
             conn.Open()
             Dim cl As New OleDbCommand
             cl.Connection = conn
-            Dim ds As New OleDbDataAdapter
-            ds.SelectCommand = New OleDbCommand
-            ds.SelectCommand.Connection = conn
+            Dim da As New OleDbDataAdapter
+            da.SelectCommand = New OleDbCommand
+            da.SelectCommand.Connection = conn
             Dim mydataset As New DataSet
-            ds.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 奶品,kehu as 客户,leibie as 业务备注,mon as 金额,shuliang as 数量,zantingzhi as 暂停截止时间 from jilu where shijian>=? and shijian<=?"
-            ds.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = riqi1
-            ds.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = riqi2
-            ds.Fill(mydataset, "jilu")
+            da.SelectCommand.CommandText = "select shijian as 时间,xiangmu as 奶品,kehu as 客户,leibie as 业务备注,mon as 金额,shuliang as 数量,zantingzhi as 暂停截止时间 from jilu where shijian>=? and shijian<=?"
+            da.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = riqi1
+            da.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = riqi2
+            da.Fill(mydataset, "jilu")
             DataGridView1.DataSource = mydataset.Tables("jilu")
             conn.Close()
         Catch ex As Exception
