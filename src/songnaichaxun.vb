@@ -60,14 +60,14 @@ Public Class songnaichaxun
             Dim cn As OleDb.OleDbConnection
             Dim ry As String
             Dim xm As String
-            Dim xqu As String
+            Dim dqname As String
             Dim dr As OleDb.OleDbDataReader
             Dim sl As String
             Dim hm As String
 
             '创建我的数据集，与数据源交互使用
             Dim ds As DataSet
-            xqu = name.name
+            dqname = name.name
             '创建一个Access项目，我的数据集和项目一起使用
             cn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             '打开数据库链接
@@ -216,14 +216,14 @@ Public Class songnaichaxun
             Dim cn As OleDb.OleDbConnection
             Dim ry As String
             Dim xm As String
-            Dim xqu As String
+            Dim dqname As String
             Dim dr As OleDb.OleDbDataReader
             Dim sl As String
             Dim hm As String
 
             '创建我的数据集，与数据源交互使用
             Dim ds As DataSet
-            xqu = name.name
+            dqname = name.name
             '创建一个Access项目，我的数据集和项目一起使用
             cn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             '打开数据库链接
@@ -286,15 +286,15 @@ Public Class songnaichaxun
             Dim DataAdapter As OleDb.OleDbDataAdapter
             Dim cn As OleDb.OleDbConnection
             Dim ry As String
-            Dim xqu As String
+            Dim dqname As String
             Dim dr As OleDb.OleDbDataReader
             Dim sl As String
-            Dim xmu As String
+            Dim xm As String
             Dim hm As String
 
             '创建我的数据集，与数据源交互使用
             Dim ds As DataSet
-            xqu = name.name
+            dqname = name.name
             '创建一个Access项目，我的数据集和项目一起使用
             cn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             '打开数据库链接
@@ -306,7 +306,7 @@ Public Class songnaichaxun
 
             hm = Trim(Me.ComboBox1.Text)
             ry = Trim(Me.ComboBox2.Text)
-            xmu = Trim(Me.ComboBox3.Text)
+            xm = Trim(Me.ComboBox3.Text)
 
             '创建数据集，并选择表进行操作
             DataAdapter = New OleDb.OleDbDataAdapter
@@ -318,7 +318,7 @@ Public Class songnaichaxun
             ' The order of the parameters must match the markers: start, end, then product.
             DataAdapter.SelectCommand.Parameters.Add("ks", OleDb.OleDbType.Date).Value = ks
             DataAdapter.SelectCommand.Parameters.Add("js", OleDb.OleDbType.Date).Value = js
-            DataAdapter.SelectCommand.Parameters.Add("xmu", OleDb.OleDbType.VarWChar).Value = xmu
+            DataAdapter.SelectCommand.Parameters.Add("xm", OleDb.OleDbType.VarWChar).Value = xm
             ds = New DataSet
             '将记录添加到数据集
             DataAdapter.Fill(ds, "songnai")
@@ -352,8 +352,8 @@ Public Class songnaichaxun
         Dim DataAdapter As OleDb.OleDbDataAdapter
         Dim cn As OleDb.OleDbConnection
         Dim ry As String
+        Dim hm As String
         Dim xm As String
-        Dim xqu As String
         Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 0)
         Dim js As DateTime = New DateTime(Me.DateTimePicker2.Value.Year, Me.DateTimePicker2.Value.Month, Me.DateTimePicker2.Value.Day, 23, 59, 59)
 
@@ -368,7 +368,7 @@ Public Class songnaichaxun
         Dim y As Integer
         Dim x As Integer
         Dim NumRow As Integer
-        Dim s As String
+        Dim dqname As String
         '---------------------------
         '创建一个Access项目，我的数据集和项目一起使用
         cn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
@@ -381,12 +381,10 @@ Public Class songnaichaxun
 
 
         '##用户名称##
-        s = name.name
+        dqname = name.name
         ry = Trim(Me.ComboBox2.Text)
-        ' Here xm holds the courier from ComboBox1, not the product, and it binds to
-        ' songnaiyuan=?.
-        xm = Trim(Me.ComboBox1.Text)
-        xqu = Trim(Me.ComboBox3.Text)
+        hm = Trim(Me.ComboBox1.Text)
+        xm = Trim(Me.ComboBox3.Text)
 
         '创建数据集，并选择表进行操作
         DataAdapter = New OleDb.OleDbDataAdapter
@@ -397,7 +395,7 @@ Public Class songnaichaxun
         DataAdapter.SelectCommand.CommandText = "select shijian as 时间,xingming as 姓名,xiaoqu as 住址区域,dizhi as 详细地址,dianhua as 电话,xiangmu as 奶品,shuliang as 数量,songnaiyuan as 送奶员 from songnai where shijian>=? and shijian<=? and songnaiyuan=? and beizhu='" + beizhu + "'" '根据选择的时间操作 
         DataAdapter.SelectCommand.Parameters.Add("ks", OleDb.OleDbType.Date).Value = ks
         DataAdapter.SelectCommand.Parameters.Add("js", OleDb.OleDbType.Date).Value = js
-        DataAdapter.SelectCommand.Parameters.Add("xm", OleDb.OleDbType.VarWChar).Value = xm
+        DataAdapter.SelectCommand.Parameters.Add("hm", OleDb.OleDbType.VarWChar).Value = hm
         DataSet1 = New DataSet
         '将记录添加到数据集
         DataAdapter.Fill(DataSet1, "songnai")
@@ -456,8 +454,8 @@ Public Class songnaichaxun
         Dim DataAdapter As OleDb.OleDbDataAdapter
         Dim cn As OleDb.OleDbConnection
         Dim ry As String
+        Dim hm As String
         Dim xm As String
-        Dim xqu As String
 
         Dim ks As DateTime = New DateTime(Me.DateTimePicker1.Value.Year, Me.DateTimePicker1.Value.Month, Me.DateTimePicker1.Value.Day, 0, 0, 0)
         Dim js As DateTime = New DateTime(Me.DateTimePicker2.Value.Year, Me.DateTimePicker2.Value.Month, Me.DateTimePicker2.Value.Day, 23, 59, 59)
@@ -472,7 +470,7 @@ Public Class songnaichaxun
         Dim y As Integer
         Dim x As Integer
         Dim NumRow As Integer
-        Dim s As String
+        Dim dqname As String
         '---------------------------
         '创建一个Access项目，我的数据集和项目一起使用
         cn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
@@ -485,10 +483,10 @@ Public Class songnaichaxun
 
 
         '##用户名称##
-        s = name.name
+        dqname = name.name
         ry = Trim(Me.ComboBox2.Text)
-        xm = Trim(Me.ComboBox1.Text)
-        xqu = Trim(Me.ComboBox3.Text)
+        hm = Trim(Me.ComboBox1.Text)
+        xm = Trim(Me.ComboBox3.Text)
 
         '创建数据集，并选择表进行操作
         DataAdapter = New OleDb.OleDbDataAdapter
