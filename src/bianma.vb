@@ -36,7 +36,7 @@ Public Class bianma
         Dim time2 As Date = date2.AddDays(1)
         Dim st As New zhucebiao
         Dim date1 As Date = Now
-        Dim int As Integer = DateDiff(DateInterval.Day, date1, date2)
+        Dim tianshu As Integer = DateDiff(DateInterval.Day, date1, date2)
         Dim oledbcon As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
         oledbcon.Open()
         Dim cmd As OleDbCommand = New OleDbCommand()
@@ -88,7 +88,7 @@ Public Class bianma
             Dim date1 As Date = date3.Date
             ' Counted from the start of the pause's first day, DateDiff by day gives the whole days
             ' to the pause end whatever its time of day. A pause end before that moves jzrq earlier.
-            Dim int As Integer = DateDiff(DateInterval.Day, date1, date5)
+            Dim tianshu As Integer = DateDiff(DateInterval.Day, date1, date5)
             Dim oledbcon As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             oledbcon.Open()
             Dim cmd As OleDbCommand = New OleDbCommand()
@@ -102,9 +102,9 @@ Public Class bianma
             jzrq = dr(0)
             dr.Close()
             ' jzrq is read before any update so the shift starts from the stored end date. If
-            ' the pause runs from the 3rd to the 10th, int is 7, and a jzrq on the 20th becomes
+            ' the pause runs from the 3rd to the 10th, tianshu is 7, and a jzrq on the 20th becomes
             ' the 27th.
-            lastdate = jzrq.AddDays(int)
+            lastdate = jzrq.AddDays(tianshu)
 
             Dim kehu As String
             kehu = TextBox1.Text
@@ -141,7 +141,7 @@ Public Class bianma
             cmd.Parameters.AddWithValue("?", kehu)
             cmd.Parameters.AddWithValue("?", TextBox4.Text)
             cmd.ExecuteNonQuery()
-            Dim zantingzhi As String = ""
+            Dim xiangmu As String = ""
             Dim str2 As String = "订奶"
             Dim str3 As String = "0"
             ' The log row puts an empty string in xiangmu, the date text in zantingzhi and the
@@ -149,7 +149,7 @@ Public Class bianma
             cmd.CommandText = "insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang)values(?,?,?,?,?,?,?)"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("?", CStr(Now()))
-            cmd.Parameters.AddWithValue("?", zantingzhi)
+            cmd.Parameters.AddWithValue("?", xiangmu)
             cmd.Parameters.AddWithValue("?", TextBox1.Text)
             cmd.Parameters.AddWithValue("?", tx)
             cmd.Parameters.AddWithValue("?", str4)
@@ -187,7 +187,7 @@ Public Class bianma
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Try
             Dim st As New zhucebiao
-            Dim kehu, temp, kehu5, tx, str, f5 As String, qie As Date
+            Dim kehu, temp, leibie, tx, str, f5 As String, qie As Date
             If TextBox1.Text = "" Then
                 MessageBox.Show("请输入客户姓名")
                 Exit Sub
@@ -212,14 +212,14 @@ Public Class bianma
             tx = ""
             str = "订奶"
             temp = "0"
-            kehu5 = "恢复订奶"
+            leibie = "恢复订奶"
             cmd.CommandText = "insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang)values(?,?,?,?,?,?,?)"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("?", CStr(Now()))
             cmd.Parameters.AddWithValue("?", tx)
             cmd.Parameters.AddWithValue("?", TextBox1.Text)
             cmd.Parameters.AddWithValue("?", tx)
-            cmd.Parameters.AddWithValue("?", kehu5)
+            cmd.Parameters.AddWithValue("?", leibie)
             cmd.Parameters.AddWithValue("?", temp)
             cmd.Parameters.AddWithValue("?", temp)
             cmd.ExecuteNonQuery()
@@ -343,7 +343,7 @@ Public Class bianma
             Dim time2 As Date = date3.AddDays(1)
             Dim st As New zhucebiao
             Dim date1 As Date = Now
-            Dim int As Integer = DateDiff(DateInterval.Day, date1, date3)
+            Dim tianshu As Integer = DateDiff(DateInterval.Day, date1, date3)
             Dim oledbcon As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             oledbcon.Open()
             Dim cmd As OleDbCommand = New OleDbCommand()
@@ -356,7 +356,7 @@ Public Class bianma
             jzrq = dr(0)
             dr.Close()
             Dim lastdate As Date
-            lastdate = jzrq.AddDays(int)
+            lastdate = jzrq.AddDays(tianshu)
 
             Dim kehu As String
             kehu = TextBox1.Text
@@ -371,13 +371,13 @@ Public Class bianma
             cmd.Parameters.AddWithValue("?", kehu)
             cmd.ExecuteNonQuery()
 
-            Dim zantingzhi As String = ""
+            Dim xiangmu As String = ""
             Dim str2 As String = "订奶"
             Dim str3 As String = "0"
             cmd.CommandText = "insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang)values(?,?,?,?,?,?,?)"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("?", CStr(Now()))
-            cmd.Parameters.AddWithValue("?", zantingzhi)
+            cmd.Parameters.AddWithValue("?", xiangmu)
             cmd.Parameters.AddWithValue("?", TextBox1.Text)
             cmd.Parameters.AddWithValue("?", tx)
             cmd.Parameters.AddWithValue("?", str4)
@@ -413,7 +413,7 @@ Public Class bianma
             date5 = date3.AddDays(1)
             Dim st As New zhucebiao
             Dim date1 As Date = Today
-            Dim int As Integer = DateDiff(DateInterval.Day, date1, date3)
+            Dim tianshu As Integer = DateDiff(DateInterval.Day, date1, date3)
             Dim oledbcon As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             oledbcon.Open()
             Dim cmd As OleDbCommand = New OleDbCommand()
@@ -447,9 +447,9 @@ Public Class bianma
                 Dim kehu As String
                 jzrq = CType(arjiezhi.Item(i), Date)
                 kehu = arname.Item(i)
-                ' int is fixed before the loop, so every customer moves by the same count,
+                ' tianshu is fixed before the loop, so every customer moves by the same count,
                 ' measured from their own stored jzrq.
-                lastdate = jzrq.AddDays(int)
+                lastdate = jzrq.AddDays(tianshu)
                 cmd.CommandText = "update dingnaikehu set zhuangtai=? where xingming=? and xiangmu=?"
                 cmd.Parameters.Clear()
                 cmd.Parameters.AddWithValue("?", str4)
@@ -479,13 +479,13 @@ Public Class bianma
             Dim mo As String = DateTimePicker3.Value.Month.ToString
             Dim tx As String
             tx = yy & mo & DateTimePicker3.Value.Day.ToString
-            Dim zantingzhi As String = ""
+            Dim xiangmu As String = ""
             Dim str2 As String = "订奶"
             Dim str3 As String = "0"
             cmd.CommandText = "insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang)values(?,?,?,?,?,?,?)"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("?", CStr(Now()))
-            cmd.Parameters.AddWithValue("?", zantingzhi)
+            cmd.Parameters.AddWithValue("?", xiangmu)
             cmd.Parameters.AddWithValue("?", TextBox1.Text)
             cmd.Parameters.AddWithValue("?", tx)
             cmd.Parameters.AddWithValue("?", str4)
