@@ -75,7 +75,7 @@ Public Class liudongjiayou
     ''' and phone boxes start empty.
     ''' </summary>
     Private Sub liudongjiayou_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim myda As New zhucebiao, my As String = myda.danjia
+        Dim zhuce As New zhucebiao, danjia As String = zhuce.danjia
         Dim conOleDb As System.Data.OleDb.OleDbConnection
         Dim myCommand As OleDb.OleDbCommand
         Dim danwei As String
@@ -167,15 +167,15 @@ Public Class liudongjiayou
                 ' query's ? as well.
                 myCommand.CommandText = "select xiaoqu,dizhi,dianhua from dingnaikehu where xingming=?"
                 Try
-                    Dim oscar As System.Data.OleDb.OleDbDataReader
-                    oscar = myCommand.ExecuteReader()
+                    Dim dr As System.Data.OleDb.OleDbDataReader
+                    dr = myCommand.ExecuteReader()
                     ' When several rows share the name, the last row read wins.
-                    While oscar.Read()
-                        ComboBox1.Text = oscar(0).ToString
-                        TextBox3.Text = oscar(1).ToString
-                        TextBox4.Text = oscar(2).ToString
+                    While dr.Read()
+                        ComboBox1.Text = dr(0).ToString
+                        TextBox3.Text = dr(1).ToString
+                        TextBox4.Text = dr(2).ToString
                     End While
-                    oscar.Close()
+                    dr.Close()
                     shuliang.Text = ""
                     bianhao.Focus()
                 Catch err As Exception
@@ -225,16 +225,16 @@ Public Class liudongjiayou
         prkehu = ComboBox1.Text
         prshijian = DateTimePicker1.Value.ToString
         Dim conOleDb As System.Data.OleDb.OleDbConnection, myCommand As OleDb.OleDbCommand, oda As New System.Data.OleDb.OleDbDataAdapter
-        Dim kuncun As String, kuncunt As Integer, zhuangtait As String, vpizhun As String
-        Dim changzhu As String, myleibie As String
-        Dim mykehu As String, kehu As String, myshangdian As String, zhuangtait1 As String
+        Dim zhuangtai2 As String, vpizhun As String
+        Dim xiangmu As String, songnaiyuan As String
+        Dim kehu As String, zhuangtai1 As String
         Dim newd As Integer
 
         prdizhi = TextBox3.Text
         przhijian = TextBox1.Text
         prdianhua = TextBox4.Text
         Dim myname As New zhucebiao
-        Dim diming As String = myname.name
+        Dim yonghuming As String = myname.name
 
 
         conOleDb = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
@@ -245,23 +245,21 @@ Public Class liudongjiayou
         oda.SelectCommand.Connection = conOleDb
         Dim ods1 As New DataSet
         Dim ckguan As String = bianhao.Text
-        zhuangtait1 = "未打印"
+        zhuangtai1 = "未打印"
         kehu = Trim(ComboBox1.Text)
-        mykehu = "未打印"
-        myshangdian = Trim(ComboBox1.Text)
-        changzhu = ""
-        myleibie = Trim(ComboBox3.Text)
+        xiangmu = ""
+        songnaiyuan = Trim(ComboBox3.Text)
         With myCommand
             .Parameters.AddWithValue("@p1", bianhao.Text)
             .Parameters.AddWithValue("@p2", shuliang.Text)
             .Parameters.AddWithValue("@p3", TextBox9.Text)
             .Parameters.AddWithValue("@p4", TextBox10.Text)
-            .Parameters.AddWithValue("@zhuangtai", zhuangtait1)
+            .Parameters.AddWithValue("@zhuangtai", zhuangtai1)
             .Parameters.AddWithValue("@p5", TextBox4.Text)
-            .Parameters.AddWithValue("@yingyeyuan", diming)
-            .Parameters.AddWithValue("@p6", myshangdian)
-            .Parameters.AddWithValue("@p7", myleibie)
-            .CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,[money],zhuangtai,huohao,yingyeyuan,kehu,diqu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,'" & changzhu & "',?,?,?,?,?,?,?,?,?)"
+            .Parameters.AddWithValue("@yingyeyuan", yonghuming)
+            .Parameters.AddWithValue("@p6", kehu)
+            .Parameters.AddWithValue("@p7", songnaiyuan)
+            .CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,[money],zhuangtai,huohao,yingyeyuan,kehu,diqu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,'" & xiangmu & "',?,?,?,?,?,?,?,?,?)"
             .ExecuteNonQuery()
             .CommandText = "select hao from danju"
             Dim gongxie As System.Data.OleDb.OleDbDataReader = .ExecuteReader()
@@ -273,8 +271,6 @@ Public Class liudongjiayou
             danjuhao = Now.Year.ToString & Now.Month.ToString & Now.Day.ToString & "0" & newd + 1
             .Parameters.Clear()
             .Parameters.Add("@newd", SqlDbType.BigInt).Value = newd + 1
-            kuncunt = newd + 1
-            kuncun = kuncunt
             Label19.Text = danjuhao
             .CommandText = "update danju set hao=?"
             .ExecuteNonQuery()
@@ -282,7 +278,7 @@ Public Class liudongjiayou
             .Parameters.AddWithValue("@kehu", kehu)
             ' Every unprinted xiaoshou row of this customer takes the new receipt number, not only
             ' the row inserted above.
-            .CommandText = "update xiaoshou set danhao='" & danjuhao & "' where kehu=? and zhuangtai='" & zhuangtait1 & "'"
+            .CommandText = "update xiaoshou set danhao='" & danjuhao & "' where kehu=? and zhuangtai='" & zhuangtai1 & "'"
             .ExecuteNonQuery()
             vpizhun = "未打印"
             PrintDocument2.Print()
@@ -291,8 +287,8 @@ Public Class liudongjiayou
                 deng = deng + 1
                 deng = deng + 1
             Loop
-            zhuangtait = "已打印"
-            .CommandText = "update xiaoshou set zhuangtai='" & zhuangtait & "' where zhuangtai='" & vpizhun & "'"
+            zhuangtai2 = "已打印"
+            .CommandText = "update xiaoshou set zhuangtai='" & zhuangtai2 & "' where zhuangtai='" & vpizhun & "'"
             .ExecuteNonQuery()
             .CommandText = "delete from xiaoshou where zhuangtai='" & vpizhun & "'"
             .ExecuteNonQuery()
@@ -319,23 +315,23 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim myprice As New zhucebiao, myp As String, mysh As String, mpizhun As String, mcxgz As String, mskehu As String
-        Dim myiza As String
-        Dim conoldb As System.Data.OleDb.OleDbConnection, daxie As String
-        conoldb = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
-        conoldb.Open()
+        Dim zhuce As New zhucebiao, myp As String, mysh As String, yidayin As String, mcxgz As String, weidayin As String
+        Dim kehu As String
+        Dim conOleDb As System.Data.OleDb.OleDbConnection, danhao As String
+        conOleDb = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
+        conOleDb.Open()
         Dim mycmm As New System.Data.OleDb.OleDbCommand
-        mycmm.Connection = conoldb
-        daxie = Label19.Text
-        mskehu = "未打印"
+        mycmm.Connection = conOleDb
+        danhao = Label19.Text
+        weidayin = "未打印"
         With mycmm
             ' Rows carrying the receipt number shown in Label19 are set back to unprinted. The sum
             ' below, taken over the customer's unprinted rows, then includes them.
-            .CommandText = "update xiaoshou set zhuangtai='" & mskehu & "' where danhao='" & daxie & "'"
+            .CommandText = "update xiaoshou set zhuangtai='" & weidayin & "' where danhao='" & danhao & "'"
             .ExecuteNonQuery()
             mcxgz = "未打印"
-            myiza = Trim(ComboBox1.Text)
-            .Parameters.AddWithValue("@kehu", myiza)
+            kehu = Trim(ComboBox1.Text)
+            .Parameters.AddWithValue("@kehu", kehu)
             .CommandText = "select sum([money]) from xiaoshou where kehu=? and zhuangtai='" & mcxgz & "'"
             Dim sumd As System.Data.OleDb.OleDbDataReader = .ExecuteReader()
             sumd.Read()
@@ -343,11 +339,11 @@ Public Class liudongjiayou
             sumd.Close()
             .Parameters.Clear()
         End With
-        myp = myprice.danjia
-        mysh = myprice.shouhuo
+        myp = zhuce.danjia
+        mysh = zhuce.shouhuo
 
         PrintDocument2.Print()
-        mpizhun = "已打印"
+        yidayin = "已打印"
         Dim deng As Integer = 0
         Do Until deng > 1000
             deng = deng + 1
@@ -355,9 +351,9 @@ Public Class liudongjiayou
         Loop
         ' This UPDATE has no WHERE clause, so every xiaoshou row is marked printed, not only the
         ' rows of the current receipt.
-        mycmm.CommandText = "update xiaoshou set zhuangtai='" & mpizhun & "'"
+        mycmm.CommandText = "update xiaoshou set zhuangtai='" & yidayin & "'"
         mycmm.ExecuteNonQuery()
-        conoldb.Close()
+        conOleDb.Close()
     End Sub
 
     Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
@@ -384,8 +380,8 @@ Public Class liudongjiayou
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim shuju As String
-        Dim cinban As Integer = 0
-        Dim shuju0 As String
+        Dim count As Integer = 0
+        Dim qiankuan As String
         Dim hao As Integer
 
         ' The three combo boxes are checked here; the numbers are checked before the first write.
@@ -405,52 +401,52 @@ Public Class liudongjiayou
         Dim myname As New zhucebiao
         Dim mydiqu As String = Trim(ComboBox1.Text)
         Dim shuju2, shuju1, shuju3, shuju4, shuju5, shuju6, shuju7 As String
-        Dim diming As String, postt As String, myriqi As String, oda1 As System.Data.OleDb.OleDbDataAdapter
+        Dim yonghuming As String, zantingzhi As String, leibie As String, oda1 As System.Data.OleDb.OleDbDataAdapter
 
-        diming = myname.name
+        yonghuming = myname.name
         If CheckBox1.Checked = True Then
-            cinban = cinban + 1
+            count = count + 1
             shuju1 = "送"
         Else
             shuju1 = "不送"
         End If
         If CheckBox2.Checked = True Then
-            cinban = cinban + 1
+            count = count + 1
             shuju2 = "送"
         Else
             shuju2 = "不送"
         End If
         If CheckBox3.Checked = True Then
-            cinban = cinban + 1
+            count = count + 1
             shuju3 = "送"
         Else
             shuju3 = "不送"
         End If
         If CheckBox4.Checked = True Then
-            cinban = cinban + 1
+            count = count + 1
             shuju4 = "送"
         Else
             shuju4 = "不送"
         End If
         If CheckBox5.Checked = True Then
-            cinban = cinban + 1
+            count = count + 1
             shuju5 = "送"
         Else
             shuju5 = "不送"
         End If
         If CheckBox6.Checked = True Then
-            cinban = cinban + 1
+            count = count + 1
             shuju6 = "送"
         Else
             shuju6 = "不送"
         End If
         If CheckBox7.Checked = True Then
-            cinban = cinban + 1
+            count = count + 1
             shuju7 = "送"
         Else
             shuju7 = "不送"
         End If
-        If (Trim(ComboBox4.Text) = "每周七天中选择" And cinban = 0) Or Not IsNumeric(shuliang.Text) Or Not IsNumeric(TextBox2.Text) Or Not IsNumeric(TextBox10.Text) Or Not IsNumeric(TextBox9.Text) Then
+        If (Trim(ComboBox4.Text) = "每周七天中选择" And count = 0) Or Not IsNumeric(shuliang.Text) Or Not IsNumeric(TextBox2.Text) Or Not IsNumeric(TextBox10.Text) Or Not IsNumeric(TextBox9.Text) Then
             MessageBox.Show("信息不完整")
             Return
         End If
@@ -470,7 +466,6 @@ Public Class liudongjiayou
         oda.SelectCommand = New OleDb.OleDbCommand
         oda.SelectCommand.Connection = conOleDb
         Dim ods As New DataSet
-        Dim xiaoqu As String = bianhao.Text
         Dim panduans As String = "未打印"
         Dim kehu As String = Trim(ComboBox1.Text)
         ' tixing is set to yesterday and qisong to a year from now; both go into the row as text.
@@ -480,8 +475,8 @@ Public Class liudongjiayou
         Dim zhuangtait1 As String = "未打印"
         Dim myshangdian As String = Trim(ComboBox1.Text)
         shuju = ""
-        Dim myleibie As String = Trim(ComboBox3.Text)
-        Dim mydanyuan As String = Trim(ComboBox1.Text)
+        Dim songnaiyuan As String = Trim(ComboBox3.Text)
+        Dim xiaoqu As String = Trim(ComboBox1.Text)
         Dim zhuangtai As String = "正常"
         Dim zaowan As String = Trim(ComboBox2.Text)
         Dim beizhu As String = "未送"
@@ -489,27 +484,27 @@ Public Class liudongjiayou
         ' The unpaid part keeps the cents. A total of 150 with 100.5 paid gives 49.5.
         Dim weifu As String = CDec(TextBox10.Text) - CDec(TextBox9.Text)
         Dim mydnsj As Date = DateTimePicker1.Value
-        Dim yingci As Integer
-        Dim timet As Date
-        ' If the cycle text matches none of the four items, timet keeps its default Date value and
+        Dim tianshu As Integer
+        Dim jiezhi As Date
+        ' If the cycle text matches none of the four items, jiezhi keeps its default Date value and
         ' no songnai rows are written.
         If Trim(ComboBox4.Text) = "每周七天中选择" Then
             ' With weekday selection the end date spreads the total deliveries over whole weeks.
             ' For example, 10 deliveries on 5 checked days gives 10 / 5 * 7 = 14 days, and 10 on 3
-            ' days gives 23.33, stored as 23. The check above keeps cinban above 0 here.
-            yingci = CInt(TextBox2.Text) / cinban * 7
-            timet = mydnsj.AddDays(yingci)
+            ' days gives 23.33, stored as 23. The check above keeps count above 0 here.
+            tianshu = CInt(TextBox2.Text) / count * 7
+            jiezhi = mydnsj.AddDays(tianshu)
         ElseIf Trim(ComboBox4.Text) = "每天一次" Then
             ' The end date is the start plus deliveries times the interval; 10 deliveries every
             ' two days ends 20 days after the start.
-            yingci = CInt(TextBox2.Text)
-            timet = mydnsj.AddDays(yingci)
+            tianshu = CInt(TextBox2.Text)
+            jiezhi = mydnsj.AddDays(tianshu)
         ElseIf Trim(ComboBox4.Text) = "两天一次" Then
-            yingci = CInt(TextBox2.Text) * 2
-            timet = mydnsj.AddDays(yingci)
+            tianshu = CInt(TextBox2.Text) * 2
+            jiezhi = mydnsj.AddDays(tianshu)
         ElseIf Trim(ComboBox4.Text) = "三天一次" Then
-            yingci = CInt(TextBox2.Text) * 3
-            timet = mydnsj.AddDays(yingci)
+            tianshu = CInt(TextBox2.Text) * 3
+            jiezhi = mydnsj.AddDays(tianshu)
         End If
         ' yushu is the total quantity over the subscription; 2 per delivery times 30 deliveries
         ' gives 60.
@@ -523,89 +518,89 @@ Public Class liudongjiayou
             .Parameters.AddWithValue("@shuliang", shuliang.Text)
             .Parameters.AddWithValue("@money", TextBox10.Text)
             .Parameters.AddWithValue("@yifu", TextBox9.Text)
-            .Parameters.AddWithValue("@songnaiyuan", myleibie)
+            .Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
             .Parameters.AddWithValue("@xingming", TextBox1.Text)
             .Parameters.AddWithValue("@dizhi", TextBox3.Text)
             .Parameters.AddWithValue("@dianhua", TextBox4.Text)
-            .Parameters.AddWithValue("@xiaoqu", mydanyuan)
+            .Parameters.AddWithValue("@xiaoqu", xiaoqu)
             .Parameters.AddWithValue("@zhouqi", zhouqi)
             .Parameters.AddWithValue("@zaowan", zaowan)
             .Parameters.AddWithValue("@zongci", TextBox2.Text)
             .Parameters.AddWithValue("@yucishu", TextBox2.Text)
             .Parameters.AddWithValue("@yumoney", TextBox10.Text)
             .Parameters.AddWithValue("@danjia", TextBox5.Text)
-            .CommandText = ("insert into dingnaikehu(dnsj,xiangmu,jzrq,shuliang,lrsj,[money],yifu,songnaiyuan,weifu,xingming,dizhi,dianhua,xiaoqu,zhuangtai,zhouqi,zaowan,tixing,qisong,zongci,yucishu,yumoney,danjia,yushu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,'" & timet & "',?,'" & Now() & "',?,?,?,'" & weifu & "',?,?,?,?,'" & zhuangtai & "',?,?,'" & tixing & "','" & qisong & "',?,?,?,?,'" & yushu & "')")
+            .CommandText = ("insert into dingnaikehu(dnsj,xiangmu,jzrq,shuliang,lrsj,[money],yifu,songnaiyuan,weifu,xingming,dizhi,dianhua,xiaoqu,zhuangtai,zhouqi,zaowan,tixing,qisong,zongci,yucishu,yumoney,danjia,yushu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,'" & jiezhi & "',?,'" & Now() & "',?,?,?,'" & weifu & "',?,?,?,?,'" & zhuangtai & "',?,?,'" & tixing & "','" & qisong & "',?,?,?,?,'" & yushu & "')")
             .ExecuteNonQuery()
-            postt = ""
-            myriqi = "订奶"
+            zantingzhi = ""
+            leibie = "订奶"
             .Parameters.Clear()
             .Parameters.AddWithValue("@xiangmu", bianhao.Text)
             .Parameters.AddWithValue("@kehu", TextBox1.Text)
             .Parameters.AddWithValue("@mon", TextBox10.Text)
-            .CommandText = ("insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,?,'" & postt & "','" & myriqi & "',?,'" & yushu & "')")
+            .CommandText = ("insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,?,'" & zantingzhi & "','" & leibie & "',?,'" & yushu & "')")
             .ExecuteNonQuery()
-            Dim inban As Integer = 0
-            Dim xiaoqu1 As String
-            xiaoqu1 = shuliang.Text
+            Dim pianyi As Integer = 0
+            Dim meicishuliang As String
+            meicishuliang = shuliang.Text
             .Parameters.Clear()
             ' These eight values are bound once and reused by every songnai insert in the branches
             ' below, matching their eight ? marks in order.
             .Parameters.AddWithValue("@xiangmu", mnaip)
-            .Parameters.AddWithValue("@shuliang", xiaoqu1)
-            .Parameters.AddWithValue("@songnaiyuan", myleibie)
+            .Parameters.AddWithValue("@shuliang", meicishuliang)
+            .Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
             .Parameters.AddWithValue("@xingming", TextBox1.Text)
             .Parameters.AddWithValue("@dizhi", TextBox3.Text)
             .Parameters.AddWithValue("@dianhua", TextBox4.Text)
             .Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
             .Parameters.AddWithValue("@zaowan", zaowan)
             If Trim(ComboBox4.Text) = "每周七天中选择" Then
-                Dim percent As Integer
+                Dim i As Integer
                 ' This loop walks calendar days from dnsj and writes a row only on checked
                 ' weekdays, until TextBox2 rows are written.
-                For percent = 0 To CInt(TextBox2.Text) - 1
+                For i = 0 To CInt(TextBox2.Text) - 1
 
-                    Dim iob As Date = DateAdd(DateInterval.Day, inban, dnsj)
+                    Dim riqi As Date = DateAdd(DateInterval.Day, pianyi, dnsj)
                     ' DayOfWeek converts to its number as text, from Sunday "0" to Saturday "6".
                     ' So "0" pairs with shuju7 from CheckBox7, and "1" to "6" pair with shuju1 to
                     ' shuju6.
-                    Dim hongwen As String = Trim(iob.DayOfWeek)
-                    If hongwen = "0" And shuju7 = "送" Then
-                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                    Dim xingqi As String = Trim(riqi.DayOfWeek)
+                    If xingqi = "0" And shuju7 = "送" Then
+                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                         .ExecuteNonQuery()
 
-                    ElseIf hongwen = "1" And shuju1 = "送" Then
+                    ElseIf xingqi = "1" And shuju1 = "送" Then
 
-                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                         .ExecuteNonQuery()
-                    ElseIf hongwen = "2" And shuju2 = "送" Then
+                    ElseIf xingqi = "2" And shuju2 = "送" Then
 
-                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
-                        .ExecuteNonQuery()
-
-                    ElseIf hongwen = "3" And shuju3 = "送" Then
-
-                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                         .ExecuteNonQuery()
 
-                    ElseIf hongwen = "4" And shuju4 = "送" Then
+                    ElseIf xingqi = "3" And shuju3 = "送" Then
 
-                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                         .ExecuteNonQuery()
 
-                    ElseIf hongwen = "5" And shuju5 = "送" Then
+                    ElseIf xingqi = "4" And shuju4 = "送" Then
 
-                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                         .ExecuteNonQuery()
 
-                    ElseIf hongwen = "6" And shuju6 = "送" Then
+                    ElseIf xingqi = "5" And shuju5 = "送" Then
 
-                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                        .ExecuteNonQuery()
+
+                    ElseIf xingqi = "6" And shuju6 = "送" Then
+
+                        .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                         .ExecuteNonQuery()
 
                     End If
                     ' A day without delivery does not count toward the TextBox2 deliveries.
-                    If Choose(iob.DayOfWeek + 1, shuju7, shuju1, shuju2, shuju3, shuju4, shuju5, shuju6) <> "送" Then percent = percent - 1
-                    inban = inban + 1
+                    If Choose(riqi.DayOfWeek + 1, shuju7, shuju1, shuju2, shuju3, shuju4, shuju5, shuju6) <> "送" Then i = i - 1
+                    pianyi = pianyi + 1
                 Next
             ElseIf Trim(ComboBox4.Text) = "每天一次" Then
 
@@ -614,36 +609,36 @@ Public Class liudongjiayou
                 ' written in all. A total of 1 or 0 writes only this row.
                 .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & dnsj & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                 .ExecuteNonQuery()
-                Dim percent As Integer = 0
-                For percent = 0 To CInt(TextBox2.Text) - 2
-                    inban = inban + 1
-                    Dim iob As Date = DateAdd(DateInterval.Day, inban, dnsj)
-                    .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                Dim i As Integer = 0
+                For i = 0 To CInt(TextBox2.Text) - 2
+                    pianyi = pianyi + 1
+                    Dim riqi As Date = DateAdd(DateInterval.Day, pianyi, dnsj)
+                    .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                     .ExecuteNonQuery()
                 Next
             ElseIf Trim(ComboBox4.Text) = "两天一次" Then
 
                 .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & dnsj & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                 .ExecuteNonQuery()
-                Dim percent As Integer = 0
-                For percent = 0 To CInt(TextBox2.Text) - 2
+                Dim i As Integer = 0
+                For i = 0 To CInt(TextBox2.Text) - 2
                     ' Each pass moves two more days from dnsj. For 4 deliveries the rows fall on
                     ' dnsj, dnsj + 2, dnsj + 4 and dnsj + 6.
-                    inban = inban + 2
-                    Dim iob As Date = DateAdd(DateInterval.Day, inban, dnsj)
+                    pianyi = pianyi + 2
+                    Dim riqi As Date = DateAdd(DateInterval.Day, pianyi, dnsj)
 
-                    .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                    .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                     .ExecuteNonQuery()
                 Next
             ElseIf Trim(ComboBox4.Text) = "三天一次" Then
 
                 .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & dnsj & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                 .ExecuteNonQuery()
-                Dim percent As Integer = 0
-                For percent = 0 To CInt(TextBox2.Text) - 2
-                    inban = inban + 3
-                    Dim iob As Date = DateAdd(DateInterval.Day, inban, dnsj)
-                    .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & iob & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
+                Dim i As Integer = 0
+                For i = 0 To CInt(TextBox2.Text) - 2
+                    pianyi = pianyi + 3
+                    Dim riqi As Date = DateAdd(DateInterval.Day, pianyi, dnsj)
+                    .CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,'" & beizhu & "','" & zhuangtai & "')")
                     .ExecuteNonQuery()
                 Next
             End If
@@ -651,11 +646,11 @@ Public Class liudongjiayou
             ' A receivable row is written only for underpayment; paying in full or more writes
             ' nothing to yingshou.
             If CDec(TextBox9.Text) < CDec(TextBox10.Text) Then
-                shuju0 = CDec(TextBox10.Text) - CDec(TextBox9.Text)
+                qiankuan = CDec(TextBox10.Text) - CDec(TextBox9.Text)
                 .Parameters.Clear()
                 .Parameters.AddWithValue("@xiangmu", bianhao.Text & " ")
                 .Parameters.AddWithValue("@kehu", TextBox1.Text)
-                .CommandText = ("insert into yingshou(shijian,xiangmu,[money],kehu)values(' " & Now() & " ',?,'" & shuju0 & "',?)")
+                .CommandText = ("insert into yingshou(shijian,xiangmu,[money],kehu)values(' " & Now() & " ',?,'" & qiankuan & "',?)")
                 .ExecuteNonQuery()
             End If
 
