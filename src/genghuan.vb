@@ -248,16 +248,16 @@ Public Class genghuan
         Dim xiaoqu As String = Trim(ComboBox1.Text)
         Dim zhuangtai1 As String = "未打印"
         Dim jiao As String
-        Dim songnaiyuan As String = Trim(ComboBox1.Text)
-        Dim file As String = ""
+        Dim kehu As String = Trim(ComboBox1.Text)
+        Dim xiangmu As String = ""
         Dim danhao As String
         Dim x As Integer
         Dim danhao1 As String
-        Dim shouhuoren As String = Trim(ComboBox3.Text)
+        Dim songnaiyuan As String = Trim(ComboBox3.Text)
 
         mycomm.CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,[money],zhuangtai,huohao,yingyeyuan,kehu,diqu)values(?,?,?,?,?,?,?,?,?,?,?)"
         mycomm.Parameters.Add("@shijian", OleDbType.Date).Value = Convert.ToDateTime(DateTimePicker1.Value.ToString)
-        mycomm.Parameters.AddWithValue("@file", file)
+        mycomm.Parameters.AddWithValue("@xiangmu", xiangmu)
         mycomm.Parameters.AddWithValue("@bianhao", bianhao.Text)
         mycomm.Parameters.AddWithValue("@shuliang", shuliang.Text)
         mycomm.Parameters.AddWithValue("@yifu", TextBox9.Text)
@@ -265,8 +265,8 @@ Public Class genghuan
         mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
         mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
         mycomm.Parameters.AddWithValue("@yingyeyuan", yonghuming)
+        mycomm.Parameters.AddWithValue("@kehu", kehu)
         mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
-        mycomm.Parameters.AddWithValue("@shouhuoren", shouhuoren)
         mycomm.ExecuteNonQuery()
         mycomm.Parameters.Clear()
         mycomm.CommandText = "select hao from danju"
@@ -331,15 +331,15 @@ Public Class genghuan
         myconn.Open()
         Dim mycomm As New OleDbCommand
         mycomm.Connection = myconn
-        Dim m As String = Label19.Text
+        Dim danhao As String = Label19.Text
         Dim zhuangtai1 As String = "未打印"
         mycomm.CommandText = "update xiaoshou set zhuangtai='" & zhuangtai1 & "' where danhao=?"
-        mycomm.Parameters.AddWithValue("@danhao", m)
+        mycomm.Parameters.AddWithValue("@danhao", danhao)
         mycomm.ExecuteNonQuery()
         mycomm.Parameters.Clear()
-        Dim qiankuan As String = "未打印"
+        Dim weidayin As String = "未打印"
         Dim kehuname1 As String = Trim(ComboBox1.Text)
-        mycomm.CommandText = "select sum([money]) from xiaoshou where kehu=? and zhuangtai='" & qiankuan & "'"
+        mycomm.CommandText = "select sum([money]) from xiaoshou where kehu=? and zhuangtai='" & weidayin & "'"
         mycomm.Parameters.AddWithValue("@kehu", kehuname1)
         Dim mydr2 As OleDbDataReader
         mydr2 = mycomm.ExecuteReader
@@ -503,11 +503,10 @@ Public Class genghuan
         Dim vipdanhao As String = bianhao.Text
         Dim zhuangtai3 As String = "未打印"
         Dim xiaoqu As String = Trim(ComboBox1.Text)
-        ' tixing is stored as one day before now, and qisong (from daoqi) as twelve months after
-        ' now.
-        Dim jiaoquyu As Date = Now.AddDays(-1)
-        Dim daoqijiao As Date = DateTimePicker1.Value
-        Dim daoqi As Date = Now.AddMonths(12)
+        ' tixing is stored as one day before now, and qisong as twelve months after now.
+        Dim tixing As Date = Now.AddDays(-1)
+        Dim dnsj As Date = DateTimePicker1.Value
+        Dim qisong As Date = Now.AddMonths(12)
         Dim zhuangtai2 As String = "未打印"
         Dim xiaoqu2 As String = Trim(ComboBox1.Text)
         Dim file As String = ""
@@ -515,42 +514,42 @@ Public Class genghuan
         Dim xiaoqu1 As String = Trim(ComboBox1.Text)
         Dim zhuangtai1 As String = "正常"
         Dim zaowan As String = Trim(ComboBox2.Text)
-        Dim songnai As String = "未送"
+        Dim beizhu As String = "未送"
         Dim zhouqi As String = Trim(ComboBox4.Text)
-        Dim zhekou As String
+        Dim weifu As String
         ' The unpaid part keeps the cents. For example, amount 210.5 and paid 200 store 10.5.
-        zhekou = CDec(TextBox10.Text) - CDec(TextBox9.Text)
-        Dim snaipin As Date = DateTimePicker1.Value
+        weifu = CDec(TextBox10.Text) - CDec(TextBox9.Text)
+        Dim mydnsj As Date = DateTimePicker1.Value
         Dim jiezhi As Date
-        Dim aa As Integer
+        Dim tianshu As Integer
         Dim zhouqi1 As String
         ' The branches match the ComboBox4 items exactly after Trim. Typed text that matches none
         ' leaves jiezhi at Date's default value, and no delivery rows are inserted further down.
         If Trim(ComboBox4.Text) = "每周七天中选择" Then
             ' The end date spans whole weeks: deliveries / checked days * 7. For example, 10
             ' deliveries on 5 weekdays gives 14 days, and on 3 weekdays 23.33 rounds to 23.
-            aa = CInt(TextBox2.Text) / count * 7
-            jiezhi = snaipin.AddDays(aa)
+            tianshu = CInt(TextBox2.Text) / count * 7
+            jiezhi = mydnsj.AddDays(tianshu)
 
 
         ElseIf Trim(ComboBox4.Text) = "每天一次" Then
             ' Implicit string-to-Integer conversion. For example, 30 deliveries end 30 days after
             ' the start.
-            aa = TextBox2.Text
-            jiezhi = snaipin.AddDays(aa)
+            tianshu = TextBox2.Text
+            jiezhi = mydnsj.AddDays(tianshu)
         ElseIf Trim(ComboBox4.Text) = "两天一次" Then
             ' For example, 15 deliveries every second day end 30 days after the start, and 10
             ' every third day also end at 30.
-            aa = CInt(TextBox2.Text) * 2
-            jiezhi = snaipin.AddDays(aa)
+            tianshu = CInt(TextBox2.Text) * 2
+            jiezhi = mydnsj.AddDays(tianshu)
         ElseIf Trim(ComboBox4.Text) = "三天一次" Then
-            aa = CInt(TextBox2.Text) * 3
-            jiezhi = snaipin.AddDays(aa)
+            tianshu = CInt(TextBox2.Text) * 3
+            jiezhi = mydnsj.AddDays(tianshu)
 
         End If
         ' Total quantity over the order: 2 per delivery for 30 deliveries gives 60. It is stored
         ' as yushu and as the log row's quantity.
-        Dim zongm As String = CInt(shuliang.Text) * CInt(TextBox2.Text)
+        Dim yushu As String = CInt(shuliang.Text) * CInt(TextBox2.Text)
         ' The 23 placeholders are bound by position, so the AddWithValue calls below must stay in
         ' this column order.
         mycomm.CommandText = "insert into dingnaikehu(dnsj,xiangmu,jzrq,shuliang,lrsj,[money],yifu,songnaiyuan,weifu,xingming,dizhi,dianhua,xiaoqu,zhuangtai,zhouqi,zaowan,tixing,qisong,zongci,yucishu,yumoney,danjia,yushu)values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
@@ -564,7 +563,7 @@ Public Class genghuan
         mycomm.Parameters.AddWithValue("@money", TextBox10.Text)
         mycomm.Parameters.AddWithValue("@yifu", TextBox9.Text)
         mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
-        mycomm.Parameters.AddWithValue("@weifu", zhekou)
+        mycomm.Parameters.AddWithValue("@weifu", weifu)
         mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
         mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
         mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
@@ -572,150 +571,150 @@ Public Class genghuan
         mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
         mycomm.Parameters.AddWithValue("@zhouqi", zhouqi)
         mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-        mycomm.Parameters.AddWithValue("@tixing", CStr(jiaoquyu))
-        mycomm.Parameters.AddWithValue("@qisong", CStr(daoqi))
+        mycomm.Parameters.AddWithValue("@tixing", CStr(tixing))
+        mycomm.Parameters.AddWithValue("@qisong", CStr(qisong))
         mycomm.Parameters.AddWithValue("@zongci", TextBox2.Text)
         mycomm.Parameters.AddWithValue("@yucishu", TextBox2.Text)
         mycomm.Parameters.AddWithValue("@yumoney", TextBox10.Text)
         mycomm.Parameters.AddWithValue("@danjia", TextBox5.Text)
-        mycomm.Parameters.AddWithValue("@yushu", zongm)
+        mycomm.Parameters.AddWithValue("@yushu", yushu)
         mycomm.ExecuteNonQuery()
-        Dim vipname As String = ""
+        Dim zantingzhi As String = ""
         ' Log category for a product switch; zantingzhi is stored empty.
-        Dim prleibie As String = "奶品更换"
+        Dim leibie As String = "奶品更换"
         mycomm.CommandText = "insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang)values(?,?,?,?,?,?,?)"
         mycomm.Parameters.Clear()
         mycomm.Parameters.Add("@shijian", OleDbType.Date).Value = Convert.ToDateTime(DateTimePicker1.Value.ToString)
         mycomm.Parameters.AddWithValue("@xiangmu", bianhao.Text)
         mycomm.Parameters.AddWithValue("@kehu", TextBox1.Text)
-        mycomm.Parameters.AddWithValue("@zantingzhi", vipname)
-        mycomm.Parameters.AddWithValue("@leibie", prleibie)
+        mycomm.Parameters.AddWithValue("@zantingzhi", zantingzhi)
+        mycomm.Parameters.AddWithValue("@leibie", leibie)
         mycomm.Parameters.AddWithValue("@mon", TextBox10.Text)
-        mycomm.Parameters.AddWithValue("@shuliang", zongm)
+        mycomm.Parameters.AddWithValue("@shuliang", yushu)
         mycomm.ExecuteNonQuery()
 
-        Dim positive As Integer = 0
-        Dim total As String
-        total = shuliang.Text
+        Dim pianyi As Integer = 0
+        Dim meicishuliang As String
+        meicishuliang = shuliang.Text
         If Trim(ComboBox4.Text) = "每周七天中选择" Then
             ' Walks calendar days from the start date and inserts a row only on checked weekdays,
             ' until TextBox2 rows are written. For example, 7 deliveries from a Monday with Monday,
             ' Wednesday and Friday checked end on the Monday two weeks later.
             For i = 0 To CInt(TextBox2.Text) - 1
 
-                Dim d = DateAdd(DateInterval.Day, positive, daoqijiao)
+                Dim riqi = DateAdd(DateInterval.Day, pianyi, dnsj)
                 ' Converting DayOfWeek to a string gives its number, 0 for Sunday through 6 for
                 ' Saturday. So 0 maps to CheckBox7's flag and 1 to CheckBox1's.
-                If Trim(d.DayOfWeek) = "0" And qi = "送" Then
+                If Trim(riqi.DayOfWeek) = "0" And qi = "送" Then
                     mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                     mycomm.Parameters.Clear()
-                    mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                    mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                     mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                    mycomm.Parameters.AddWithValue("@shuliang", total)
+                    mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                     mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                     mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                     mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                     mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                     mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                     mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                    mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                    mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                     mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                     mycomm.ExecuteNonQuery()
 
-                ElseIf Trim(d.DayOfWeek) = "1" And yi = "送" Then
+                ElseIf Trim(riqi.DayOfWeek) = "1" And yi = "送" Then
                     mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                     mycomm.Parameters.Clear()
-                    mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                    mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                     mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                    mycomm.Parameters.AddWithValue("@shuliang", total)
+                    mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                     mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                     mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                     mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                     mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                     mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                     mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                    mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                    mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                     mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                     mycomm.ExecuteNonQuery()
-                ElseIf Trim(d.DayOfWeek) = "2" And er = "送" Then
+                ElseIf Trim(riqi.DayOfWeek) = "2" And er = "送" Then
                     mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                     mycomm.Parameters.Clear()
-                    mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                    mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                     mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                    mycomm.Parameters.AddWithValue("@shuliang", total)
+                    mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                     mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                     mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                     mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                     mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                     mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                     mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                    mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                    mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                     mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                     mycomm.ExecuteNonQuery()
-                ElseIf Trim(d.DayOfWeek) = "3" And san = "送" Then
+                ElseIf Trim(riqi.DayOfWeek) = "3" And san = "送" Then
                     mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                     mycomm.Parameters.Clear()
-                    mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                    mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                     mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                    mycomm.Parameters.AddWithValue("@shuliang", total)
+                    mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                     mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                     mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                     mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                     mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                     mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                     mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                    mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                    mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                     mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                     mycomm.ExecuteNonQuery()
-                ElseIf Trim(d.DayOfWeek) = "4" And si = "送" Then
+                ElseIf Trim(riqi.DayOfWeek) = "4" And si = "送" Then
                     mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                     mycomm.Parameters.Clear()
-                    mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                    mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                     mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                    mycomm.Parameters.AddWithValue("@shuliang", total)
+                    mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                     mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                     mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                     mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                     mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                     mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                     mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                    mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                    mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                     mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                     mycomm.ExecuteNonQuery()
-                ElseIf Trim(d.DayOfWeek) = "5" And wu = "送" Then
+                ElseIf Trim(riqi.DayOfWeek) = "5" And wu = "送" Then
                     mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                     mycomm.Parameters.Clear()
-                    mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                    mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                     mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                    mycomm.Parameters.AddWithValue("@shuliang", total)
+                    mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                     mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                     mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                     mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                     mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                     mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                     mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                    mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                    mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                     mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                     mycomm.ExecuteNonQuery()
-                ElseIf Trim(d.DayOfWeek) = "6" And liu = "送" Then
+                ElseIf Trim(riqi.DayOfWeek) = "6" And liu = "送" Then
                     mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                     mycomm.Parameters.Clear()
-                    mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                    mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                     mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                    mycomm.Parameters.AddWithValue("@shuliang", total)
+                    mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                     mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                     mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                     mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                     mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                     mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                     mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                    mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                    mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                     mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                     mycomm.ExecuteNonQuery()
                 End If
                 ' Advances one calendar day per pass; a day without delivery does not count.
-                If Choose(d.DayOfWeek + 1, qi, yi, er, san, si, wu, liu) <> "送" Then i = i - 1
-                positive = positive + 1
+                If Choose(riqi.DayOfWeek + 1, qi, yi, er, san, si, wu, liu) <> "送" Then i = i - 1
+                pianyi = pianyi + 1
             Next
         ElseIf Trim(ComboBox4.Text) = "每天一次" Then
             ' The first row is on the start date. The loop then adds TextBox2 minus one rows at
@@ -723,51 +722,51 @@ Public Class genghuan
             ' row is written.
             mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
             mycomm.Parameters.Clear()
-            mycomm.Parameters.AddWithValue("@shijian", CStr(daoqijiao))
+            mycomm.Parameters.AddWithValue("@shijian", CStr(dnsj))
             mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-            mycomm.Parameters.AddWithValue("@shuliang", total)
+            mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
             mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
             mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
             mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
             mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
             mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
             mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-            mycomm.Parameters.AddWithValue("@beizhu", songnai)
+            mycomm.Parameters.AddWithValue("@beizhu", beizhu)
             mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
             mycomm.ExecuteNonQuery()
             For i = 0 To CInt(TextBox2.Text) - 2
 
-                positive = positive + 1
-                Dim d = DateAdd(DateInterval.Day, positive, daoqijiao)
+                pianyi = pianyi + 1
+                Dim riqi = DateAdd(DateInterval.Day, pianyi, dnsj)
 
                 mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                 mycomm.Parameters.Clear()
-                mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                 mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                mycomm.Parameters.AddWithValue("@shuliang", total)
+                mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                 mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                 mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                 mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                 mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                 mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                 mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                 mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                 mycomm.ExecuteNonQuery()
             Next
         ElseIf Trim(ComboBox4.Text) = "两天一次" Then
             mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
             mycomm.Parameters.Clear()
-            mycomm.Parameters.AddWithValue("@shijian", CStr(daoqijiao))
+            mycomm.Parameters.AddWithValue("@shijian", CStr(dnsj))
             mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-            mycomm.Parameters.AddWithValue("@shuliang", total)
+            mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
             mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
             mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
             mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
             mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
             mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
             mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-            mycomm.Parameters.AddWithValue("@beizhu", songnai)
+            mycomm.Parameters.AddWithValue("@beizhu", beizhu)
             mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
             mycomm.ExecuteNonQuery()
 
@@ -775,21 +774,21 @@ Public Class genghuan
 
                 ' Offsets grow by two. For example, 4 deliveries give the start-date row plus
                 ' rows 2, 4 and 6 days after the start.
-                positive = positive + 2
-                Dim d = DateAdd(DateInterval.Day, positive, daoqijiao)
+                pianyi = pianyi + 2
+                Dim riqi = DateAdd(DateInterval.Day, pianyi, dnsj)
 
                 mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                 mycomm.Parameters.Clear()
-                mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                 mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                mycomm.Parameters.AddWithValue("@shuliang", total)
+                mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                 mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                 mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                 mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                 mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                 mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                 mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                 mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                 mycomm.ExecuteNonQuery()
 
@@ -798,16 +797,16 @@ Public Class genghuan
         ElseIf Trim(ComboBox4.Text) = "三天一次" Then
             mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
             mycomm.Parameters.Clear()
-            mycomm.Parameters.AddWithValue("@shijian", CStr(daoqijiao))
+            mycomm.Parameters.AddWithValue("@shijian", CStr(dnsj))
             mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-            mycomm.Parameters.AddWithValue("@shuliang", total)
+            mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
             mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
             mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
             mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
             mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
             mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
             mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-            mycomm.Parameters.AddWithValue("@beizhu", songnai)
+            mycomm.Parameters.AddWithValue("@beizhu", beizhu)
             mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
             mycomm.ExecuteNonQuery()
 
@@ -815,36 +814,36 @@ Public Class genghuan
 
                 ' Same as the two-day cycle with a step of three: 4 deliveries give rows 3, 6 and
                 ' 9 days after the start.
-                positive = positive + 3
-                Dim d = DateAdd(DateInterval.Day, positive, daoqijiao)
+                pianyi = pianyi + 3
+                Dim riqi = DateAdd(DateInterval.Day, pianyi, dnsj)
 
                 mycomm.CommandText = "insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values(?,?,?,?,?,?,?,?,?,?,?)"
                 mycomm.Parameters.Clear()
-                mycomm.Parameters.AddWithValue("@shijian", CStr(d))
+                mycomm.Parameters.AddWithValue("@shijian", CStr(riqi))
                 mycomm.Parameters.AddWithValue("@xiangmu", dnaipin)
-                mycomm.Parameters.AddWithValue("@shuliang", total)
+                mycomm.Parameters.AddWithValue("@shuliang", meicishuliang)
                 mycomm.Parameters.AddWithValue("@songnaiyuan", songnaiyuan)
                 mycomm.Parameters.AddWithValue("@xingming", TextBox1.Text)
                 mycomm.Parameters.AddWithValue("@dizhi", TextBox3.Text)
                 mycomm.Parameters.AddWithValue("@dianhua", TextBox4.Text)
                 mycomm.Parameters.AddWithValue("@xiaoqu", Trim(ComboBox1.Text))
                 mycomm.Parameters.AddWithValue("@zaowan", zaowan)
-                mycomm.Parameters.AddWithValue("@beizhu", songnai)
+                mycomm.Parameters.AddWithValue("@beizhu", beizhu)
                 mycomm.Parameters.AddWithValue("@zhuangtai", zhuangtai1)
                 mycomm.ExecuteNonQuery()
             Next
 
         End If
-        Dim shouhuor As String
+        Dim qiankuan As String
         ' Only an underpayment is recorded; paying the full amount or more adds no row. For
         ' example, amount 210 and paid 150 record 60.
         If CDec(TextBox9.Text) < CDec(TextBox10.Text) Then
-            shouhuor = CDec(TextBox10.Text) - CDec(TextBox9.Text)
+            qiankuan = CDec(TextBox10.Text) - CDec(TextBox9.Text)
             mycomm.CommandText = "insert into yingshou(shijian,xiangmu,[money],kehu)values(?,?,?,?)"
             mycomm.Parameters.Clear()
             mycomm.Parameters.AddWithValue("@shijian", " " & Now & " ")
             mycomm.Parameters.AddWithValue("@xiangmu", bianhao.Text & " ")
-            mycomm.Parameters.AddWithValue("@money", shouhuor)
+            mycomm.Parameters.AddWithValue("@money", qiankuan)
             mycomm.Parameters.AddWithValue("@kehu", TextBox1.Text)
             mycomm.ExecuteNonQuery()
 
