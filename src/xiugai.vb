@@ -81,9 +81,9 @@ Public Class xiugai
         oc.CommandText = "select danwei from ziliao"
         Dim odr As OleDbDataReader = oc.ExecuteReader
         odr.Read()
-        Dim bba As String = (odr(0))
+        Dim danwei As String = (odr(0))
         odr.Close()
-        prdanwei = bba
+        prdanwei = danwei
         odc.Close()
         odc.Dispose()
         TextBox4.Text = ""
@@ -124,9 +124,9 @@ Public Class xiugai
 
             Dim oc As New OleDbCommand()
             oc.Connection = odc
-            Dim tty As String = Trim(TextBox1.Text)
+            Dim xingming As String = Trim(TextBox1.Text)
             oc.CommandText = ("select count(xingming) from dingnaikehu where xingming=?")
-            canshu(oc, tty)
+            canshu(oc, xingming)
             Dim os As OleDbDataReader = oc.ExecuteReader()
             Dim shumu As Integer
             If os.Read() Then
@@ -164,12 +164,12 @@ Public Class xiugai
             ' The grid is refreshed even when no customer matched, which leaves it empty.
             sjs = New DataSet
             zt1 = "正常"
-            Dim dr As New OleDbDataAdapter
-            dr.SelectCommand = New OleDbCommand
-            dr.SelectCommand.Connection = odc
-            dr.SelectCommand.CommandText = "select xingming as 姓名,dnsj as 订奶时间,xiaoqu as 住址区域,dizhi as 详细地址,dianhua as 电话,xiangmu as 奶品,jzrq as 截止日期,zhouqi as 送奶周期,shuliang as 数量,[money] as 金额,yifu as 已付款,weifu as 未付款,zaowan as 送奶时间,songnaiyuan as 送奶员,zhuangtai as 状态 from dingnaikehu where xingming=?"
-            dr.SelectCommand.Parameters.AddWithValue("?", TextBox1.Text)
-            dr.Fill(sjs, "dingnaikehu")
+            Dim da As New OleDbDataAdapter
+            da.SelectCommand = New OleDbCommand
+            da.SelectCommand.Connection = odc
+            da.SelectCommand.CommandText = "select xingming as 姓名,dnsj as 订奶时间,xiaoqu as 住址区域,dizhi as 详细地址,dianhua as 电话,xiangmu as 奶品,jzrq as 截止日期,zhouqi as 送奶周期,shuliang as 数量,[money] as 金额,yifu as 已付款,weifu as 未付款,zaowan as 送奶时间,songnaiyuan as 送奶员,zhuangtai as 状态 from dingnaikehu where xingming=?"
+            da.SelectCommand.Parameters.AddWithValue("?", TextBox1.Text)
+            da.Fill(sjs, "dingnaikehu")
 
             DataGridView1.DataSource = sjs.Tables("dingnaikehu")
             odc.Close()
@@ -228,7 +228,7 @@ Public Class xiugai
         przhijian = TextBox1.Text
         prdianhua = TextBox4.Text
         Dim zhuce1 As New zhucebiao
-        Dim name1 As String = zhuce1.name
+        Dim yonghuming As String = zhuce1.name
 
         Dim odc As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
         odc.Open()
@@ -250,23 +250,23 @@ Public Class xiugai
         Dim beizhu As String = ""
         Dim yuangong As String = Trim((ComboBox3.Text))
         oc.CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,[money],zhuangtai,huohao,yingyeyuan,kehu,diqu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,?,?,?,?,?,?,?,?,?)"
-        canshu(oc, beizhu, Me.bianhao.Text, Me.shuliang.Text, TextBox9.Text, TextBox10.Text, piqian, TextBox4.Text, name1, kehu, yuangong)
+        canshu(oc, beizhu, Me.bianhao.Text, Me.shuliang.Text, TextBox9.Text, TextBox10.Text, piqian, TextBox4.Text, yonghuming, kehu, yuangong)
         oc.ExecuteNonQuery()
-        Dim dby As Integer
+        Dim hao As Integer
 
         oc.Parameters.Clear()
         oc.CommandText = "select hao from danju"
         Dim odr As OleDbDataReader = oc.ExecuteReader
         odr.Read()
-        dby = odr(0)
+        hao = odr(0)
         odr.Close()
         ' + binds tighter than &, so the number is year, month and day without padding, then "0",
         ' then hao + 1. For example, month 3, day 5 and hao 7 end in "3508".
-        danjuhao = (Now.Year.ToString & Now.Month.ToString & Now.Day.ToString & "0" & dby + 1)
-        oc.Parameters.Add("@newd", SqlDbType.BigInt).Value = dby + 1
+        danjuhao = (Now.Year.ToString & Now.Month.ToString & Now.Day.ToString & "0" & hao + 1)
+        oc.Parameters.Add("@newd", SqlDbType.BigInt).Value = hao + 1
         Dim abc As Integer
 
-        abc = dby + 1
+        abc = hao + 1
         Dim xx As String
         xx = abc
         Label19.Text = danjuhao
@@ -379,8 +379,8 @@ Public Class xiugai
     ''' the new subscription, history row, deliveries and any unpaid amount are written.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim tishi As Integer
-        tishi = 0
+        Dim count As Integer
+        count = 0
         ' Delivery time, delivery staff and cycle must all be chosen.
         If ComboBox2.Text = "" Or ComboBox3.Text = "" Or ComboBox4.Text = "" Then
             MessageBox.Show("信息不完整")
@@ -397,53 +397,53 @@ Public Class xiugai
 
         Dim zhuce1 As New zhucebiao
         Dim kehu1 As String = Trim((ComboBox1.Text))
-        Dim name1 As String = zhuce1.name
-        ' tishi counts the checked weekdays. Only the weekly-choice cycle uses it.
+        Dim yonghuming As String = zhuce1.name
+        ' count is the number of checked weekdays. Only the weekly-choice cycle uses it.
         Dim xingqiyi, xingqier, xingqisan, xingqisi, xingqiwu, xingqiliu, xingqiri As String
         If (CheckBox1.Checked) Then
-            tishi = tishi + 1
+            count = count + 1
             xingqiyi = "送"
         Else
             xingqiyi = "不送"
         End If
         If (CheckBox2.Checked) Then
-            tishi = tishi + 1
+            count = count + 1
             xingqier = "送"
         Else
             xingqier = "不送"
         End If
         If (CheckBox3.Checked) Then
-            tishi = tishi + 1
+            count = count + 1
             xingqisan = "送"
         Else
             xingqisan = "不送"
         End If
         If (CheckBox4.Checked) Then
-            tishi = tishi + 1
+            count = count + 1
             xingqisi = "送"
         Else
             xingqisi = "不送"
         End If
         If (CheckBox5.Checked) Then
-            tishi = tishi + 1
+            count = count + 1
             xingqiwu = "送"
         Else
             xingqiwu = "不送"
         End If
         If (CheckBox6.Checked) Then
-            tishi = tishi + 1
+            count = count + 1
             xingqiliu = "送"
         Else
             xingqiliu = "不送"
         End If
         If (CheckBox7.Checked) Then
-            tishi = tishi + 1
+            count = count + 1
             xingqiri = "送"
         Else
             xingqiri = "不送"
         End If
         ' Nothing is deleted until the numbers parse and the weekday cycle has a checked day.
-        If (Trim((ComboBox4.Text)) = "每周七天中选择" And tishi = 0) Or Not IsNumeric(shuliang.Text) Or Not IsNumeric(TextBox2.Text) Or Not IsNumeric(TextBox10.Text) Or Not IsNumeric(TextBox9.Text) Then
+        If (Trim((ComboBox4.Text)) = "每周七天中选择" And count = 0) Or Not IsNumeric(shuliang.Text) Or Not IsNumeric(TextBox2.Text) Or Not IsNumeric(TextBox10.Text) Or Not IsNumeric(TextBox9.Text) Then
             MessageBox.Show("信息不完整")
             Exit Sub
         End If
@@ -485,153 +485,152 @@ Public Class xiugai
 
 
         Dim kehu As String = Trim((ComboBox1.Text))
-        Dim dnsj As Date = (Now.AddDays(-1))
-        Dim jzrq As Date = (DateTimePicker1.Value)
-        Dim jzrq1 As Date = (Now.AddMonths(12))
+        Dim tixing As Date = (Now.AddDays(-1))
+        Dim dnsj As Date = (DateTimePicker1.Value)
+        Dim qisong As Date = (Now.AddMonths(12))
         Dim yifu As String = "未打印"
         Dim kehu2 As String = Trim((ComboBox1.Text))
-        Dim beizhu As String = ""
         Dim yuangong As String = Trim((ComboBox3.Text))
-        Dim xiangmu As String = Trim((ComboBox1.Text))
+        Dim xiaoqu As String = Trim((ComboBox1.Text))
         Dim zhuangtai As String = "正常"
-        Dim yong As String = Trim((ComboBox2.Text))
-        Dim zhuang As String = "未送"
+        Dim zaowan As String = Trim((ComboBox2.Text))
+        Dim beizhu As String = "未送"
         Dim zhouqi As String = Trim((ComboBox4.Text))
         ' The unpaid part keeps the cents. For example, 37.5 and 20 give 17.5.
-        Dim kejizongci As String = CStr(CDec(Me.TextBox10.Text) - CDec(Me.TextBox9.Text))
-        Dim qisong As Date = DateTimePicker1.Value
+        Dim weifu As String = CStr(CDec(Me.TextBox10.Text) - CDec(Me.TextBox9.Text))
+        Dim mydnsj As Date = DateTimePicker1.Value
 
-        Dim dk As Date
-        Dim shuliang_L1 As Integer
-        ' dk is the end date, stored in jzrq: start date plus the days needed for TextBox2
+        Dim jiezhi As Date
+        Dim tianshu As Integer
+        ' jiezhi is the end date, stored in jzrq: start date plus the days needed for TextBox2
         ' deliveries. For a cycle of every three days, 10 deliveries give start + 30. With no
-        ' cycle matched, dk stays at its default date.
+        ' cycle matched, jiezhi stays at its default date.
         If Trim((ComboBox4.Text)) = "每周七天中选择" Then
             ' / is floating division and CInt rounds. For example, 10 deliveries on 3 weekdays
-            ' gives 10 / 3 × 7 ≈ 23.3, so 23 days. The check above keeps tishi above 0 here.
-            shuliang_L1 = (CInt(TextBox2.Text) / tishi) * 7
-            dk = (qisong.AddDays(shuliang_L1))
+            ' gives 10 / 3 × 7 ≈ 23.3, so 23 days. The check above keeps count above 0 here.
+            tianshu = (CInt(TextBox2.Text) / count) * 7
+            jiezhi = (mydnsj.AddDays(tianshu))
         ElseIf Trim((ComboBox4.Text)) = "每天一次" Then
-            shuliang_L1 = CInt(TextBox2.Text)
-            dk = (qisong.AddDays(shuliang_L1))
+            tianshu = CInt(TextBox2.Text)
+            jiezhi = (mydnsj.AddDays(tianshu))
         ElseIf Trim((ComboBox4.Text)) = "两天一次" Then
-            shuliang_L1 = (CInt(TextBox2.Text) * 2)
-            dk = (qisong.AddDays(shuliang_L1))
+            tianshu = (CInt(TextBox2.Text) * 2)
+            jiezhi = (mydnsj.AddDays(tianshu))
         ElseIf Trim((ComboBox4.Text)) = "三天一次" Then
-            shuliang_L1 = (CInt(TextBox2.Text) * 3)
-            dk = (qisong.AddDays(shuliang_L1))
+            tianshu = (CInt(TextBox2.Text) * 3)
+            jiezhi = (mydnsj.AddDays(tianshu))
         End If
 
-        Dim q As Integer
+        Dim i As Integer
         ' Total bottles = per-delivery quantity × delivery count. For example, 2 × 30 = 60. This
         ' is stored as yushu and as the history row's quantity.
-        Dim shengyushu As String = CStr(CInt(Me.shuliang.Text) * CInt(Me.TextBox2.Text))
+        Dim yushu As String = CStr(CInt(Me.shuliang.Text) * CInt(Me.TextBox2.Text))
         ' The 18 values bind to the ? marks in order. Some columns are filled inline instead: dnsj
-        ' gets the start date, jzrq gets dk, lrsj gets now, tixing gets yesterday and qisong gets
+        ' gets the start date, jzrq gets jiezhi, lrsj gets now, tixing gets yesterday and qisong gets
         ' a year from now.
-        oc.CommandText = ("insert into dingnaikehu(dnsj,xiangmu,jzrq,shuliang,lrsj,[money],yifu,songnaiyuan,weifu,xingming,dizhi,dianhua,xiaoqu,zhuangtai,zhouqi,zaowan,tixing,qisong,zongci,yucishu,yumoney,danjia,yushu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,'" & dk & "',?,'" & Now & "',?,?,?,?,?,?,?,?,?,?,?,'" & dnsj & "','" & jzrq1 & "',?,?,?,?,?)")
-        canshu(oc, Me.bianhao.Text, Me.shuliang.Text, TextBox10.Text, TextBox9.Text, yuangong, kejizongci, Me.TextBox1.Text, TextBox3.Text, TextBox4.Text, xiangmu, zhuangtai, zhouqi, yong, TextBox2.Text, TextBox2.Text, TextBox10.Text, TextBox5.Text, shengyushu)
+        oc.CommandText = ("insert into dingnaikehu(dnsj,xiangmu,jzrq,shuliang,lrsj,[money],yifu,songnaiyuan,weifu,xingming,dizhi,dianhua,xiaoqu,zhuangtai,zhouqi,zaowan,tixing,qisong,zongci,yucishu,yumoney,danjia,yushu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,'" & jiezhi & "',?,'" & Now & "',?,?,?,?,?,?,?,?,?,?,?,'" & tixing & "','" & qisong & "',?,?,?,?,?)")
+        canshu(oc, Me.bianhao.Text, Me.shuliang.Text, TextBox10.Text, TextBox9.Text, yuangong, weifu, Me.TextBox1.Text, TextBox3.Text, TextBox4.Text, xiaoqu, zhuangtai, zhouqi, zaowan, TextBox2.Text, TextBox2.Text, TextBox10.Text, TextBox5.Text, yushu)
         oc.ExecuteNonQuery()
-        Dim lev As String = ("")
-        Dim st1 As String = ("修改资料")
+        Dim zantingzhi As String = ("")
+        Dim leibie As String = ("修改资料")
         ' One history row per save, with leibie 修改资料, recording the amount and the total bottles.
         oc.CommandText = ("insert into jilu(shijian,xiangmu,kehu,zantingzhi,leibie,mon,shuliang)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,?,?,?,?,?)")
-        canshu(oc, bianhao.Text, Me.TextBox1.Text, lev, st1, TextBox10.Text, shengyushu)
+        canshu(oc, bianhao.Text, Me.TextBox1.Text, zantingzhi, leibie, TextBox10.Text, yushu)
 
         oc.ExecuteNonQuery()
-        Dim b As Integer
-        Dim cc As String = (shuliang.Text)
+        Dim pianyi As Integer
+        Dim meicishuliang As String = (shuliang.Text)
         ' Walks calendar days from the start date. A delivery is written only on days whose
         ' weekday is checked, until TextBox2 deliveries are written.
         If Trim((ComboBox4.Text)) = "每周七天中选择" Then
-            For q = 0 To CInt(TextBox2.Text) - 1
-                Dim tianshu As Date = DateAdd(DateInterval.Day, b, jzrq)
+            For i = 0 To CInt(TextBox2.Text) - 1
+                Dim riqi As Date = DateAdd(DateInterval.Day, pianyi, dnsj)
                 ' DayOfWeek converts to its number, 0 for Sunday through 6 for Saturday. So "0"
                 ' pairs with the Sunday box, CheckBox7, and "1" with Monday, CheckBox1.
-                If Trim((tianshu.DayOfWeek)) = "0" And xingqiri = "送" Then
-                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                    canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+                If Trim((riqi.DayOfWeek)) = "0" And xingqiri = "送" Then
+                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                    canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                     oc.ExecuteNonQuery()
-                ElseIf Trim((tianshu.DayOfWeek)) = "1" And xingqiyi = "送" Then
-                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                    canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+                ElseIf Trim((riqi.DayOfWeek)) = "1" And xingqiyi = "送" Then
+                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                    canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                     oc.ExecuteNonQuery()
-                ElseIf Trim((tianshu.DayOfWeek)) = "2" And xingqier = "送" Then
-                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                    canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+                ElseIf Trim((riqi.DayOfWeek)) = "2" And xingqier = "送" Then
+                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                    canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                     oc.ExecuteNonQuery()
-                ElseIf Trim((tianshu.DayOfWeek)) = "3" And xingqisan = "送" Then
-                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                    canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+                ElseIf Trim((riqi.DayOfWeek)) = "3" And xingqisan = "送" Then
+                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                    canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                     oc.ExecuteNonQuery()
-                ElseIf Trim((tianshu.DayOfWeek)) = "4" And xingqisi = "送" Then
-                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                    canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+                ElseIf Trim((riqi.DayOfWeek)) = "4" And xingqisi = "送" Then
+                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                    canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                     oc.ExecuteNonQuery()
-                ElseIf Trim((tianshu.DayOfWeek)) = "5" And xingqiwu = "送" Then
-                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                    canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+                ElseIf Trim((riqi.DayOfWeek)) = "5" And xingqiwu = "送" Then
+                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                    canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                     oc.ExecuteNonQuery()
-                ElseIf Trim((tianshu.DayOfWeek)) = "6" And xingqiliu = "送" Then
-                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                    canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+                ElseIf Trim((riqi.DayOfWeek)) = "6" And xingqiliu = "送" Then
+                    oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                    canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                     oc.ExecuteNonQuery()
                 End If
                 ' A day without delivery does not count toward the TextBox2 deliveries.
-                If Choose(tianshu.DayOfWeek + 1, xingqiri, xingqiyi, xingqier, xingqisan, xingqisi, xingqiwu, xingqiliu) <> "送" Then q = q - 1
-                b = b + 1
+                If Choose(riqi.DayOfWeek + 1, xingqiri, xingqiyi, xingqier, xingqisan, xingqisi, xingqiwu, xingqiliu) <> "送" Then i = i - 1
+                pianyi = pianyi + 1
             Next
         ElseIf Trim((ComboBox4.Text)) = "每天一次" Then
             ' The first delivery is dated on the start date. The loop then adds TextBox2 − 1
             ' more, so TextBox2 rows are written in total. A count of 1 skips the loop.
-            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & jzrq & "',?,?,?,?,?,?,?,?,?,?)")
-            canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & dnsj & "',?,?,?,?,?,?,?,?,?,?)")
+            canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
             oc.ExecuteNonQuery()
-            ' b starts at 0 and grows before each use, so the loop's first row is one step after
+            ' pianyi starts at 0 and grows before each use, so the loop's first row is one step after
             ' the start date. For every two days, start on the 10th and 4 deliveries, the rows are
             ' the 10th, the 12th, the 14th and the 16th.
-            For q = 0 To CInt(TextBox2.Text) - 2
-                b = b + 1
-                Dim tianshu As Date = DateAdd(DateInterval.Day, b, jzrq)
-                oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+            For i = 0 To CInt(TextBox2.Text) - 2
+                pianyi = pianyi + 1
+                Dim riqi As Date = DateAdd(DateInterval.Day, pianyi, dnsj)
+                oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                 oc.ExecuteNonQuery()
             Next
         ElseIf Trim((ComboBox4.Text)) = "两天一次" Then
-            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & jzrq & "',?,?,?,?,?,?,?,?,?,?)")
-            canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & dnsj & "',?,?,?,?,?,?,?,?,?,?)")
+            canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
             oc.ExecuteNonQuery()
-            For q = 0 To CInt(TextBox2.Text) - 2
-                b = b + 2
-                Dim tianshu As Date = DateAdd(DateInterval.Day, b, jzrq)
-                oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+            For i = 0 To CInt(TextBox2.Text) - 2
+                pianyi = pianyi + 2
+                Dim riqi As Date = DateAdd(DateInterval.Day, pianyi, dnsj)
+                oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                 oc.ExecuteNonQuery()
             Next
         ElseIf Trim((ComboBox4.Text)) = "三天一次" Then
-            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & jzrq & "',?,?,?,?,?,?,?,?,?,?)")
-            canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+            oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & dnsj & "',?,?,?,?,?,?,?,?,?,?)")
+            canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
             oc.ExecuteNonQuery()
-            For q = 0 To CInt(TextBox2.Text) - 2
-                b = b + 3
-                Dim tianshu As Date = DateAdd(DateInterval.Day, b, jzrq)
-                oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & tianshu & "',?,?,?,?,?,?,?,?,?,?)")
-                canshu(oc, bianhao2, cc, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), yong, zhuang, zhuangtai)
+            For i = 0 To CInt(TextBox2.Text) - 2
+                pianyi = pianyi + 3
+                Dim riqi As Date = DateAdd(DateInterval.Day, pianyi, dnsj)
+                oc.CommandText = ("insert into songnai(shijian,xiangmu,shuliang,songnaiyuan,xingming,dizhi,dianhua,xiaoqu,zaowan,beizhu,zhuangtai)values('" & riqi & "',?,?,?,?,?,?,?,?,?,?)")
+                canshu(oc, bianhao2, meicishuliang, yuangong, Me.TextBox1.Text, Me.TextBox3.Text, Me.TextBox4.Text, Trim((ComboBox1.Text)), zaowan, beizhu, zhuangtai)
                 oc.ExecuteNonQuery()
             Next
         End If
         ' Money is owed only when paid is below the amount. The difference is recorded as
         ' receivable.
         If CDec(TextBox9.Text) < CDec(TextBox10.Text) Then
-            Dim a As String = CStr(CDec(TextBox10.Text) - CDec(TextBox9.Text))
+            Dim qiankuan As String = CStr(CDec(TextBox10.Text) - CDec(TextBox9.Text))
             oc.CommandText = ("insert into yingshou(shijian,xiangmu,[money],kehu)values(' " & Now & " ',?,?,?)")
-            canshu(oc, Me.bianhao.Text & " ", a, TextBox1.Text)
+            canshu(oc, Me.bianhao.Text & " ", qiankuan, TextBox1.Text)
             oc.ExecuteNonQuery()
         End If
-        Dim dby As Integer
-        danjuhao = (Now.Year.ToString & Now.Month.ToString & Now.Day.ToString & "0" & dby + 1)
+        Dim hao As Integer
+        danjuhao = (Now.Year.ToString & Now.Month.ToString & Now.Day.ToString & "0" & hao + 1)
         Dim abc As Integer
-        abc = dby + 1
+        abc = hao + 1
         Dim xx As String
         xx = abc
         Dim dayinzhuangtai As String = "未打印"
