@@ -289,17 +289,17 @@ Public Class genghuan
         mycomm.CommandText = "update xiaoshou set danhao='" & danjuhao & "' where kehu=? and zhuangtai='" & zhuangtai3 & "'"
         mycomm.Parameters.AddWithValue("@kehu", xiaoqu)
         mycomm.ExecuteNonQuery()
-        Dim zhuangtaixiugai As String = "未打印"
+        Dim weidayin As String = "未打印"
         PrintDocument2.Print()
         Dim mm As Integer = 0
         Do
             mm = mm + 1
             mm = mm + 1
         Loop Until mm > 1000
-        Dim zhuangtai2 As String = "已打印"
-        mycomm.CommandText = "update xiaoshou set zhuangtai='" & zhuangtai2 & "' where zhuangtai='" & zhuangtaixiugai & "'"
+        Dim yidayin As String = "已打印"
+        mycomm.CommandText = "update xiaoshou set zhuangtai='" & yidayin & "' where zhuangtai='" & weidayin & "'"
         mycomm.ExecuteNonQuery()
-        mycomm.CommandText = "delete from xiaoshou where zhuangtai='" & zhuangtaixiugai & "'"
+        mycomm.CommandText = "delete from xiaoshou where zhuangtai='" & weidayin & "'"
         mycomm.ExecuteNonQuery()
         myconn.Close()
         myconn.Dispose()
@@ -350,13 +350,13 @@ Public Class genghuan
         danjia = zhuce.danjia
         shouhuo = zhuce.shouhuo
         PrintDocument2.Print()
-        Dim zhuangtai2 As String = "已打印"
+        Dim yidayin As String = "已打印"
         Dim mm As Integer = 0
         Do
             mm = mm + 1
             mm = mm + 1
         Loop Until mm > 1000
-        mycomm.CommandText = "update xiaoshou set zhuangtai='" & zhuangtai2 & "'"
+        mycomm.CommandText = "update xiaoshou set zhuangtai='" & yidayin & "'"
         mycomm.ExecuteNonQuery()
         myconn.Close()
     End Sub

@@ -225,7 +225,7 @@ Public Class liudongjiayou
         prkehu = ComboBox1.Text
         prshijian = DateTimePicker1.Value.ToString
         Dim conOleDb As System.Data.OleDb.OleDbConnection, myCommand As OleDb.OleDbCommand, oda As New System.Data.OleDb.OleDbDataAdapter
-        Dim zhuangtai2 As String, vpizhun As String
+        Dim yidayin As String, weidayin As String
         Dim xiangmu As String, songnaiyuan As String
         Dim kehu As String, zhuangtai1 As String
         Dim newd As Integer
@@ -280,17 +280,17 @@ Public Class liudongjiayou
             ' the row inserted above.
             .CommandText = "update xiaoshou set danhao='" & danjuhao & "' where kehu=? and zhuangtai='" & zhuangtai1 & "'"
             .ExecuteNonQuery()
-            vpizhun = "未打印"
+            weidayin = "未打印"
             PrintDocument2.Print()
             Dim deng As Integer = 0
             Do Until deng > 1000
                 deng = deng + 1
                 deng = deng + 1
             Loop
-            zhuangtai2 = "已打印"
-            .CommandText = "update xiaoshou set zhuangtai='" & zhuangtai2 & "' where zhuangtai='" & vpizhun & "'"
+            yidayin = "已打印"
+            .CommandText = "update xiaoshou set zhuangtai='" & yidayin & "' where zhuangtai='" & weidayin & "'"
             .ExecuteNonQuery()
-            .CommandText = "delete from xiaoshou where zhuangtai='" & vpizhun & "'"
+            .CommandText = "delete from xiaoshou where zhuangtai='" & weidayin & "'"
             .ExecuteNonQuery()
             conOleDb.Close()
             conOleDb.Dispose()
@@ -315,7 +315,7 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim zhuce As New zhucebiao, myp As String, mysh As String, yidayin As String, mcxgz As String, weidayin As String
+        Dim zhuce As New zhucebiao, myp As String, mysh As String, yidayin As String, weidayin As String
         Dim kehu As String
         Dim conOleDb As System.Data.OleDb.OleDbConnection, danhao As String
         conOleDb = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
@@ -329,10 +329,9 @@ Public Class liudongjiayou
             ' below, taken over the customer's unprinted rows, then includes them.
             .CommandText = "update xiaoshou set zhuangtai='" & weidayin & "' where danhao='" & danhao & "'"
             .ExecuteNonQuery()
-            mcxgz = "未打印"
             kehu = Trim(ComboBox1.Text)
             .Parameters.AddWithValue("@kehu", kehu)
-            .CommandText = "select sum([money]) from xiaoshou where kehu=? and zhuangtai='" & mcxgz & "'"
+            .CommandText = "select sum([money]) from xiaoshou where kehu=? and zhuangtai='" & weidayin & "'"
             Dim sumd As System.Data.OleDb.OleDbDataReader = .ExecuteReader()
             sumd.Read()
             pzongheji = If(IsDBNull(sumd(0)), 0D, CDec(sumd(0)))
@@ -472,7 +471,7 @@ Public Class liudongjiayou
         Dim tixing As Date = Now.AddDays(-1)
         Dim dnsj As Date = DateTimePicker1.Value
         Dim qisong As Date = Now.AddMonths(12)
-        Dim zhuangtait1 As String = "未打印"
+        Dim zhuangtai1 As String = "未打印"
         Dim myshangdian As String = Trim(ComboBox1.Text)
         shuju = ""
         Dim songnaiyuan As String = Trim(ComboBox3.Text)
@@ -659,7 +658,7 @@ Public Class liudongjiayou
             Dim newd As Integer = hao + 1
             Dim shijian As String = newd
 
-            zhuangtait1 = "未打印"
+            zhuangtai1 = "未打印"
             Dim shouhuoder As String = Trim(ComboBox1.Text)
             Dim ods1 As New DataSet
             Dim myzhuangtai As String = "正常"

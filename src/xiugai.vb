@@ -243,14 +243,14 @@ Public Class xiugai
 
         Dim ds As New DataSet
         Dim bianhao1 As String = (Me.bianhao.Text)
-        Dim weidaying As String = "未打印"
+        Dim weidayin As String = "未打印"
         Dim kehu1 As String = Trim((ComboBox1.Text))
-        Dim piqian As String = "未打印"
+        Dim zhuangtai1 As String = "未打印"
         Dim kehu As String = Trim((ComboBox1.Text))
         Dim beizhu As String = ""
         Dim yuangong As String = Trim((ComboBox3.Text))
         oc.CommandText = "insert into xiaoshou(shijian,xiangmu,haoma,shuliang,danjia,[money],zhuangtai,huohao,yingyeyuan,kehu,diqu)values(#" & Convert.ToDateTime(DateTimePicker1.Value.ToString) & "#,?,?,?,?,?,?,?,?,?,?)"
-        canshu(oc, beizhu, Me.bianhao.Text, Me.shuliang.Text, TextBox9.Text, TextBox10.Text, piqian, TextBox4.Text, yonghuming, kehu, yuangong)
+        canshu(oc, beizhu, Me.bianhao.Text, Me.shuliang.Text, TextBox9.Text, TextBox10.Text, zhuangtai1, TextBox4.Text, yonghuming, kehu, yuangong)
         oc.ExecuteNonQuery()
         Dim hao As Integer
 
@@ -272,20 +272,19 @@ Public Class xiugai
         Label19.Text = danjuhao
         oc.CommandText = ("update danju set hao=?")
         oc.ExecuteNonQuery()
-        oc.CommandText = ("update xiaoshou set danhao='" & danjuhao & "' where kehu=? and zhuangtai='" & weidaying & "'")
+        oc.CommandText = ("update xiaoshou set danhao='" & danjuhao & "' where kehu=? and zhuangtai='" & weidayin & "'")
         canshu(oc, kehu1)
         oc.ExecuteNonQuery()
 
-        Dim yifu As String = "未打印"
         PrintDocument2.Print()
         Dim v As Integer
         For v = 0 To 1000
             v = v + 1
         Next
-        Dim zlh As String = "已打印"
-        oc.CommandText = "update xiaoshou set zhuangtai='" & zlh & "' where zhuangtai='" & yifu & "'"
+        Dim yidayin As String = "已打印"
+        oc.CommandText = "update xiaoshou set zhuangtai='" & yidayin & "' where zhuangtai='" & weidayin & "'"
         oc.ExecuteNonQuery()
-        oc.CommandText = "delete from xiaoshou where zhuangtai='" & yifu & "'"
+        oc.CommandText = "delete from xiaoshou where zhuangtai='" & weidayin & "'"
         oc.ExecuteNonQuery()
         odc.Close()
         odc.Dispose()
@@ -322,32 +321,30 @@ Public Class xiugai
         Dim oc As New OleDbCommand()
         oc.Connection = odc
 
-        Dim bcc As String = (Label19.Text)
+        Dim danhao As String = (Label19.Text)
 
-        Dim nozlh As String = "未打印"
-        oc.CommandText = ("update xiaoshou set zhuangtai='" & nozlh & "' where danhao=?")
-        canshu(oc, bcc)
+        Dim weidayin As String = "未打印"
+        oc.CommandText = ("update xiaoshou set zhuangtai='" & weidayin & "' where danhao=?")
+        canshu(oc, danhao)
         oc.ExecuteNonQuery()
 
-        Dim piqian As String = "未打印"
-
         Dim kehu As String = Trim((ComboBox1.Text))
-        oc.CommandText = ("select sum([money]) from xiaoshou where kehu=? and zhuangtai='" & piqian & "'")
+        oc.CommandText = ("select sum([money]) from xiaoshou where kehu=? and zhuangtai='" & weidayin & "'")
         canshu(oc, kehu)
-        Dim oda As OleDbDataReader = oc.ExecuteReader
-        oda.Read()
-        pzongheji = If(IsDBNull(oda(0)), 0D, CDec(oda(0)))
-        oda.Close()
+        Dim odr As OleDbDataReader = oc.ExecuteReader
+        odr.Read()
+        pzongheji = If(IsDBNull(odr(0)), 0D, CDec(odr(0)))
+        odr.Close()
         Dim danjia As String = zhuce2.danjia
         Dim shouhuo As String = zhuce2.shouhuo
         PrintDocument2.Print()
         Dim d As Integer
-        Dim yidaying As String = ("已打印")
+        Dim yidayin As String = ("已打印")
         For d = 0 To 1000
             d = d + 1
         Next
         oc.Parameters.Clear()
-        oc.CommandText = "update xiaoshou set zhuangtai='" & yidaying & "'"
+        oc.CommandText = "update xiaoshou set zhuangtai='" & yidayin & "'"
         oc.ExecuteNonQuery()
 
         odc.Close()
