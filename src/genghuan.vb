@@ -34,7 +34,7 @@ Public Class genghuan
     Dim pdiming As String
     Dim pdianhming As String
     Private Sub danjia_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
 
             TextBox1.Focus()
         End If
@@ -47,13 +47,13 @@ Public Class genghuan
     ''' button.
     ''' </summary>
     Private Sub shuliang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles shuliang.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox5.Focus()
         End If
     End Sub
 
     Private Sub bianhao_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles bianhao.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             shuliang.Focus()
             shuliang.SelectAll()
 
@@ -119,7 +119,7 @@ Public Class genghuan
 
 
     Private Sub cangku_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             bianhao.Focus()
 
         End If
@@ -139,7 +139,7 @@ Public Class genghuan
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         ' Shadows the form-level field of the same name.
         Dim count As Integer
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             Dim myconn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             myconn.Open()
             Dim mycomm As New OleDbCommand
@@ -201,13 +201,13 @@ Public Class genghuan
     End Sub
 
     Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             bianhao.Focus()
         End If
     End Sub
 
     Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox1.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox3.Focus()
         End If
     End Sub
@@ -218,7 +218,7 @@ Public Class genghuan
     End Sub
 
     Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox3.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox4.Focus()
         End If
     End Sub
@@ -367,13 +367,13 @@ Public Class genghuan
     End Sub
 
     Private Sub TextBox9_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox9.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             Button2.Focus()
         End If
     End Sub
 
     Private Sub TextBox10_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox10.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             ' Paid defaults to the full amount, so an unpaid row is written only when the operator
             ' lowers it.
             TextBox9.Text = TextBox10.Text
@@ -924,7 +924,7 @@ Public Class genghuan
         TextBox2.ImeMode = System.Windows.Forms.ImeMode.Off
     End Sub
     Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             ' Amount = deliveries * quantity per delivery * unit price, rounded to two decimals.
             ' For example, 30 * 2 * 3.5 = 210. Empty or non-numeric text in any of the three boxes
             ' throws.
@@ -954,7 +954,7 @@ Public Class genghuan
     End Sub
 
     Private Sub TextBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox2.Focus()
         End If
     End Sub

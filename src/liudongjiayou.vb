@@ -40,7 +40,7 @@ Public Class liudongjiayou
     Dim pdianhming As String
 
     Private Sub danjia_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox1.Focus()
         End If
     End Sub
@@ -54,7 +54,7 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub shuliang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles shuliang.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox5.Focus()
         End If
     End Sub
@@ -64,7 +64,7 @@ Public Class liudongjiayou
     ''' price, total deliveries, amount, paid, then Save.
     ''' </summary>
     Private Sub bianhao_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles bianhao.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             shuliang.Focus()
             shuliang.SelectAll()
         End If
@@ -125,7 +125,7 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub cangku_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             bianhao.Focus()
         End If
     End Sub
@@ -141,7 +141,7 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             Dim count As Integer
             Dim conOleDb As System.Data.OleDb.OleDbConnection
             conOleDb = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
@@ -195,13 +195,13 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             bianhao.Focus()
         End If
     End Sub
 
     Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox1.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox3.Focus()
         End If
     End Sub
@@ -212,7 +212,7 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox3.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox4.Focus()
         End If
     End Sub
@@ -361,13 +361,13 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub TextBox9_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox9.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             Button2.Focus()
         End If
     End Sub
 
     Private Sub TextBox10_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox10.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             ' Pressing Enter on the amount copies it into the paid box as the default, so a full
             ' payment needs no retyping.
             TextBox9.Text = TextBox10.Text
@@ -720,7 +720,7 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub TextBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             ' The amount is deliveries × quantity × unit price, rounded to two places; 30 × 2 ×
             ' 3.5 gives 210. Any of the three boxes being empty or non-numeric makes CDec throw.
             TextBox10.Text = Math.Round(CDec(TextBox2.Text) * CDec(shuliang.Text) * CDec(TextBox5.Text), 2)
@@ -753,7 +753,7 @@ Public Class liudongjiayou
     End Sub
 
     Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox5.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox2.Focus()
         End If
     End Sub

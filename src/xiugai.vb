@@ -10,7 +10,7 @@ Public Class xiugai
     Inherits System.Windows.Forms.Form
 
     Private Sub danjia_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox1.Focus()
         End If
     End Sub
@@ -27,7 +27,7 @@ Public Class xiugai
     End Sub
 
     Private Sub shuliang_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles shuliang.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox5.Focus()
         End If
     End Sub
@@ -37,7 +37,7 @@ Public Class xiugai
     ''' (TextBox2), amount (TextBox10), paid (TextBox9), then the save button.
     ''' </summary>
     Private Sub bianhao_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles bianhao.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             shuliang.Focus()
             shuliang.SelectAll()
         End If
@@ -98,7 +98,7 @@ Public Class xiugai
     End Sub
 
     Private Sub cangku_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             bianhao.Focus()
         End If
     End Sub
@@ -117,7 +117,7 @@ Public Class xiugai
     ''' then shows all of that name's subscriptions in the grid.
     ''' </summary>
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
 
             Dim odc As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\Data\milk.mdb")
             odc.Open()
@@ -182,13 +182,13 @@ Public Class xiugai
     End Sub
 
     Private Sub TextBox4_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             bianhao.Focus()
         End If
     End Sub
 
     Private Sub ComboBox1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox1.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox3.Focus()
         End If
     End Sub
@@ -198,7 +198,7 @@ Public Class xiugai
     End Sub
 
     Private Sub TextBox3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox3.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox4.Focus()
         End If
     End Sub
@@ -357,13 +357,13 @@ Public Class xiugai
 
 
     Private Sub TextBox9_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox9.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             Button2.Focus()
         End If
     End Sub
 
     Private Sub TextBox10_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox10.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             ' The paid amount defaults to the full amount. The user can then lower it before
             ' saving.
             TextBox9.Text = TextBox10.Text
@@ -693,7 +693,7 @@ Public Class xiugai
     End Sub
 
     Private Sub TextBox2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             ' Amount = count × quantity × unit price, rounded to 2 places. For example, 30 × 2 ×
             ' 2.5 = 150. An empty or non-numeric box throws at CDec.
             TextBox10.Text = Math.Round(CDec(TextBox2.Text) * CDec(shuliang.Text) * CDec(TextBox5.Text), 2)
@@ -724,7 +724,7 @@ Public Class xiugai
     End Sub
 
     Private Sub TextBox5_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
-        If e.KeyChar = Chr(13) Then TextBox2.Focus()
+        If e.KeyChar = ChrW(Keys.Enter) Then TextBox2.Focus()
     End Sub
 
     ''' <summary>
